@@ -1,0 +1,54 @@
+Imports System.Data.OleDb
+Imports System.Windows.Forms
+Public Class dbHandler
+
+#Region " Member Functions"
+
+    ''' <summary>
+    ''' Runs the shared strSQL over connection string con; table only names the DataSet table. Fill
+    ''' opens the closed connection itself and closes it again.
+    ''' </summary>
+    Public Function selectQuery(ByVal table As String) As DataSet
+        Dim DB As Object = New OleDbConnection(con)
+        Dim commands As New OleDbCommand(strSQL, DB)
+
+        dataAdapter = New OleDbDataAdapter(commands)
+        dataSet = New DataSet
+        dataAdapter.Fill(dataSet, table)
+        DB.close()
+
+        Return dataSet
+    End Function
+
+    ''' <summary>
+    ''' Runs strSQL as a non-query and reports the result in a message box; only OleDbException is
+    ''' caught here.
+    ''' </summary>
+    Public Function AllQuery()
+        Dim conn As New OleDb.OleDbConnection(con)
+        Dim MyCommand As New OleDb.OleDbCommand()
+
+        conn.Open()
+        MyCommand.Connection = conn
+        MyCommand.CommandText = strSQL
+        MyCommand.CommandType = CommandType.Text
+        Try
+            MyCommand.ExecuteNonQuery()
+            If (interfaceBit = 0) Then
+                MessageBox.Show("Word has been added to dictionary", "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Else
+                MessageBox.Show("ຄຳສັບໄດ້ຖືກເພີ່ມເຂົ້າວັດຈະນານຸກົມແລ້ວ", "ພີມລາວ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+        Catch e As OleDb.OleDbException
+            If (interfaceBit = 0) Then
+                MessageBox.Show(e.Message, "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                MessageBox.Show("ບໍ່ສາມາດຕື່ມຄຳໄດ້", "ພີມລາວ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+        End Try
+        conn.Close()
+    End Function
+
+#End Region
+
+End Class
