@@ -30,7 +30,7 @@ Public Class Form1
         Dim iData As IDataObject = Clipboard.GetDataObject
         Dim dbObj As dbHandler
         ' Paste starts enabled only if the clipboard already holds text. Copy enables it later.
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             PasteM.Enabled = True
             PasteM1.Enabled = True
         End If
@@ -190,7 +190,8 @@ exitAction:
             End If
 
         End If
-exitApp: Application.Exit()
+exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
+        Application.Exit()
     End Sub
 
     Private Sub UndoM1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoM1.Click
@@ -220,7 +221,7 @@ exitApp: Application.Exit()
 
     Private Sub PasteM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteM.Click
         Dim iData As IDataObject = Clipboard.GetDataObject
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             TB.Paste()
             UndoM.Enabled = True
             UndoM1.Enabled = True
@@ -255,7 +256,7 @@ exitApp: Application.Exit()
         End If
         ' The clipboard object read before the cut is put back when it held text, so Delete leaves
         ' that text on the clipboard. Otherwise the deleted text stays there.
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             Clipboard.SetDataObject(iData)
         End If
         Call takhreebKar()
