@@ -6,11 +6,16 @@ Public Class dbHandler
 
     ''' <summary>
     ''' Runs the shared strSQL over connection string con; table only names the DataSet table. Fill
-    ''' opens the closed connection itself and closes it again.
+    ''' opens the closed connection itself and closes it again. values fill strSQL's ? in order.
     ''' </summary>
-    Public Function selectQuery(ByVal table As String) As DataSet
+    Public Function selectQuery(ByVal table As String, ByVal ParamArray values() As Object) As DataSet
         Dim DB As Object = New OleDbConnection(con)
         Dim commands As New OleDbCommand(strSQL, DB)
+        Dim value As Object
+
+        For Each value In values
+            commands.Parameters.AddWithValue("", value)
+        Next
 
         dataAdapter = New OleDbDataAdapter(commands)
         dataSet = New DataSet
@@ -22,16 +27,20 @@ Public Class dbHandler
 
     ''' <summary>
     ''' Runs strSQL as a non-query and reports the result in a message box; only OleDbException is
-    ''' caught here.
+    ''' caught here. values fill strSQL's ? in order.
     ''' </summary>
-    Public Function AllQuery()
+    Public Function AllQuery(ByVal ParamArray values() As Object)
         Dim conn As New OleDb.OleDbConnection(con)
         Dim MyCommand As New OleDb.OleDbCommand()
+        Dim value As Object
 
         conn.Open()
         MyCommand.Connection = conn
         MyCommand.CommandText = strSQL
         MyCommand.CommandType = CommandType.Text
+        For Each value In values
+            MyCommand.Parameters.AddWithValue("", value)
+        Next
         Try
             MyCommand.ExecuteNonQuery()
             If (interfaceBit = 0) Then
