@@ -102,6 +102,9 @@ Public Class TranslateModule
             TransB.Visible = True
             TypeB.ReadOnly = False
             PronB.ReadOnly = False
+        ElseIf SB.Text <> "" Then
+            ' A word already selected in the editor is looked up at once.
+            GoB.PerformClick()
         End If
     End Sub
 

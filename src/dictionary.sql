@@ -1,7 +1,8 @@
 -- The dictionary behind dbHandler: LaoEng (Lao word to English) and EngLao (English word to Lao).
 -- Each row is a word, its translation, its word type and its pronunciation (the Lao word, romanized).
-CREATE TABLE LaoEng (LaoWord TEXT NOT NULL, EngWord TEXT NOT NULL, WordType TEXT, Pronunciation TEXT);
-CREATE TABLE EngLao (EngWord TEXT NOT NULL, LaoWord TEXT NOT NULL, WordType TEXT, Pronunciation TEXT);
+-- English words compare without regard to case, as in the Access database that the program was written for.
+CREATE TABLE LaoEng (LaoWord TEXT NOT NULL, EngWord TEXT NOT NULL COLLATE NOCASE, WordType TEXT, Pronunciation TEXT);
+CREATE TABLE EngLao (EngWord TEXT NOT NULL COLLATE NOCASE, LaoWord TEXT NOT NULL, WordType TEXT, Pronunciation TEXT);
 INSERT INTO LaoEng VALUES ('ສະບາຍດີ', 'hello', 'interj.', 'sa-bai-di');
 INSERT INTO LaoEng VALUES ('ຂອບໃຈ', 'thank you', 'interj.', 'khop-chai');
 INSERT INTO LaoEng VALUES ('ລາກ່ອນ', 'goodbye', 'interj.', 'la-kon');

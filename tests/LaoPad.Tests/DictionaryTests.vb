@@ -17,12 +17,11 @@ Public Class DictionaryTests
         frm.LaoEngM.PerformClick()
         Assert.Equal("ລາວ", Dict().SB.Text)
         Assert.False(Dict().EditB.Enabled)
-        Dict().GoB.PerformClick()
         Assert.Equal({"he", "she", "Lao"}, Dict().CB.Items.Cast(Of String))
         Dict().CB.SelectedIndex = 2
         Assert.Equal("noun", Dict().TypeB.Text)
         frm.EngLaoM.PerformClick()
-        Dict().SB.Text = "house"
+        Dict().SB.Text = "House"
         Dict().GoB.PerformClick()
         Assert.Equal("ບ້ານ", Dict().CB.Text)
         Assert.Equal("ban", Dict().PronB.Text)
