@@ -32,6 +32,7 @@ Public Class StartTests
             f.Dispose()
         Next
         File.Delete(SettingsFile)
+        interfaceBit = 0
         frm = Nothing
         Dim program As New Threading.Thread(AddressOf Startup.Main)
         program.SetApartmentState(Threading.ApartmentState.STA)
