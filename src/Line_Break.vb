@@ -326,7 +326,7 @@ Module Line_Break
     ''' <summary>
     ''' Starts a run at each entry whose first code is 52, 53, 54, 11–17, 23 or 31. The run extends
     ''' until one of these: an entry with a base code in pb(0) to pb(3), an entry whose first code
-    ''' is 32, 33, 41–43 or 1–5, or the last entry. The run end itself is excluded from the sort.
+    ''' is 32, 33, 41–43 or 1–5, or the first extra entry. The run end is left out of the sort.
     ''' These are the classifyInput weights (1 to 6), not the final ones.
     ''' </summary>
     Private Sub reOrder()
@@ -342,7 +342,7 @@ Module Line_Break
                 start = k
                 Do While (list(k).pb(0) Mod 10) <> 0 And (list(k).pb(1) Mod 10) <> 0 And (list(k).pb(2) Mod 10) <> 0 And _
                     (list(k).pb(3) Mod 10) <> 0 And list(k).pb(0) <> 32 And list(k).pb(0) <> 33 And list(k).pb(0) <> 41 And list(k).pb(0) <> 42 And _
-                    list(k).pb(0) <> 43 And (k < list.Length - 1) And (list(k).pb(0) < 1 Or list(k).pb(0) > 5)
+                    list(k).pb(0) <> 43 And (k < list.Length - 2) And (list(k).pb(0) < 1 Or list(k).pb(0) > 5)
                     ' Moving k inside the For loop lets the outer loop skip the run just found.
                     k = k + 1
                 Loop

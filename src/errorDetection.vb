@@ -126,7 +126,7 @@ Module errorDetection
         Dim accumulativeWord As String
         Dim candidates() As String
 
-        ReDim words(syllables.Length - 1)
+        ReDim words(syllables.Length)
         For i = 0 To words.Length - 1
             words(i) = New Word
         Next
@@ -263,8 +263,8 @@ Module errorDetection
     '*************************************
     Private Sub writeToTextBox(ByVal tb As RichTextBox, ByVal type As Byte)
         ' Rewrites the text with a zero-width space after each word and counts words by their
-        ' first character. A space counts as a space, LF (10) as a paragraph, and anything else as
-        ' a word.
+        ' first character. A space counts as a space, LF (10) or CR (13) as a paragraph, and
+        ' anything else as a word.
         Dim i, paragraph, spaces, words As Integer
         Dim arr() As Char
 
@@ -280,7 +280,7 @@ Module errorDetection
             If (arr.Length <> 0) Then
                 If (arr(0) = " ") Then
                     spaces += 1
-                ElseIf (Convert.ToInt16(arr(0)) = 10) Then
+                ElseIf (Convert.ToInt16(arr(0)) = 10 Or Convert.ToInt16(arr(0)) = 13) Then
                     paragraph += 1
                 Else
                     words += 1
