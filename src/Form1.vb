@@ -216,6 +216,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
     Private Sub UndoM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoM.Click
         TB.Undo()
+        ' Mono's Undo does not repaint what it takes away.
+        TB.Invalidate()
         takhreebKar()
     End Sub
 
@@ -231,7 +233,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
     Private Sub CopyM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyM.Click
         If TB.SelectionLength > 0 Then
-            TB.Copy()
+            ' Mono's Copy adds RTF that garbles Lao (see saveFile), and its Paste prefers that RTF.
+            Clipboard.SetDataObject(TB.SelectedText)
             PasteM.Enabled = True
             PasteM1.Enabled = True
         End If
@@ -239,8 +242,11 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     End Sub
 
     Private Sub CutM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutM.Click
+        Dim cutText As String = TB.SelectedText
         If TB.SelectedText <> "" Then
             TB.Cut()
+            ' As in Copy: text alone, not Mono's RTF.
+            Clipboard.SetDataObject(cutText)
             UndoM.Enabled = True
             UndoM1.Enabled = True
         End If
@@ -249,15 +255,19 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
     Private Sub DeleteM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteM.Click
         Dim iData As IDataObject = Clipboard.GetDataObject
+        Dim cutText As String = TB.SelectedText
         If TB.SelectedText <> "" Then
             TB.Cut()
+            ' As in Cut: text alone, not Mono's RTF.
+            Clipboard.SetDataObject(cutText)
             UndoM.Enabled = True
             UndoM1.Enabled = True
         End If
         ' The clipboard object read before the cut is put back when it held text, so Delete leaves
         ' that text on the clipboard. Otherwise the deleted text stays there.
         If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
-            Clipboard.SetDataObject(iData)
+            ' Mono's object put back whole gives Lao as "?": its Unicode text is put back.
+            Clipboard.SetDataObject(iData.GetData(DataFormats.UnicodeText))
         End If
         Call takhreebKar()
     End Sub
@@ -557,6 +567,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
     Private Sub TB_MouseClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TB.MouseUp
         Dim p As Point
+        ' Under Mono a click does not give a RichTextBox the keyboard back after a modal window.
+        TB.Focus()
         If e.Button = MouseButtons.Right Then
             p = Cursor.Position
             p.X = p.X - 200
@@ -999,6 +1011,11 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             If String.Compare(ext, "rtf", True) = 0 Then
                 Try
                     TB.LoadFile(fileName, RichTextBoxStreamType.RichText)
+                    ' Mono reads the \par that closes the document as one more line break.
+                    If TB.Text.EndsWith(vbLf) Then
+                        TB.Select(TB.TextLength - 1, 1)
+                        TB.SelectedText = ""
+                    End If
                     TB.Modified = False
                 Catch ex As System.Exception
                 End Try
@@ -1039,7 +1056,21 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
         If String.Compare(ext, "rtf", True) = 0 Then
             Try
-                TB.SaveFile(fileName, RichTextBoxStreamType.RichText)
+                ' Mono writes each character above U+007F as \' and its whole hex code, which for one
+                ' above U+00FF (U+0EAA as \'EAA) no reader takes back. Going through them in text order,
+                ' those are written as \uN? instead. (An RTF without such codes is written unchanged.)
+                Dim rtf As New System.Text.StringBuilder
+                Dim i, at As Integer
+                res = TB.Rtf
+                For Each c As Char In TB.Text
+                    If AscW(c) > 127 Then
+                        i = res.IndexOf("\'" & Hex(AscW(c)), at, StringComparison.Ordinal)
+                        If i < 0 Then Exit For
+                        rtf.Append(res, at, i - at).Append(If(AscW(c) > 255, "\u" & AscW(c) & "?", "\'" & Hex(AscW(c))))
+                        at = i + 2 + Hex(AscW(c)).Length
+                    End If
+                Next
+                System.IO.File.WriteAllText(fileName, rtf.Append(res, at, res.Length - at).ToString())
                 TB.Modified = False
             Catch ex As System.Exception
             End Try

@@ -1,0 +1,114 @@
+''' <summary>
+''' J4 Edit (the Edit menu and the right-click menu), J6 Time/Date and J16 Word Wrap.
+''' </summary>
+Public Class EditTests
+    Const Lao As String = "ສະບາຍດີ ພີມລາວ"
+
+    <Fact>
+    Public Sub EditMenuCopiesPastesAndUndoesLaoText()
+        Start()
+        frm.TB.Text = Lao
+        frm.SelectM.PerformClick()
+        Assert.True(frm.CutM.Enabled And frm.CopyM.Enabled And frm.DeleteM.Enabled And frm.CutM1.Enabled And frm.CopyM1.Enabled)
+        frm.CopyM.PerformClick()
+        Assert.True(frm.PasteM.Enabled And frm.PasteM1.Enabled)
+        frm.TB.Select(frm.TB.TextLength, 0)
+        frm.PasteM.PerformClick()
+        Assert.Equal(Lao & Lao, frm.TB.Text)
+        frm.UndoM.PerformClick()
+        Assert.Equal(Lao, frm.TB.Text)
+        Assert.False(frm.CutM.Enabled Or frm.CopyM.Enabled Or frm.DeleteM.Enabled Or frm.CutM1.Enabled Or frm.CopyM1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickMenuCutsAndPastesLaoText()
+        Start()
+        frm.TB.Text = Lao
+        frm.TB.Select(0, 7)
+        frm.CutM1.PerformClick()
+        Assert.Equal(" ພີມລາວ", frm.TB.Text)
+        frm.TB.Select(frm.TB.TextLength, 0)
+        frm.PasteM1.PerformClick()
+        Assert.Equal(" ພີມລາວສະບາຍດີ", frm.TB.Text)
+        frm.UndoM1.PerformClick()
+        Assert.Equal(" ພີມລາວ", frm.TB.Text)
+        frm.SelectAllM1.PerformClick()
+        Assert.Equal(frm.TB.TextLength, frm.TB.SelectionLength)
+        Assert.True(frm.CutM1.Enabled And frm.CopyM1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteLeavesTheCopiedLaoTextOnTheClipboardElseTheDeletedText()
+        Start()
+        Clipboard.Clear()
+        frm.TB.Text = Lao
+        frm.TB.Select(0, 8)
+        frm.DeleteM.PerformClick()
+        frm.TB.Select(frm.TB.TextLength, 0)
+        ' Paste is not enabled: Ctrl+V pastes as the text box does.
+        frm.TB.Paste()
+        Assert.Equal("ພີມລາວສະບາຍດີ ", frm.TB.Text)
+        frm.TB.Text = Lao
+        frm.TB.Select(8, 6)
+        frm.CopyM.PerformClick()
+        frm.TB.Select(0, 8)
+        frm.DeleteM.PerformClick()
+        Assert.Equal("ພີມລາວ", frm.TB.Text)
+        frm.TB.Select(0, 0)
+        frm.PasteM.PerformClick()
+        Assert.Equal("ພີມລາວພີມລາວ", frm.TB.Text)
+    End Sub
+
+    ''' <summary>
+    ''' After a message box, a click in the text gives it the keyboard again.
+    ''' </summary>
+    <Fact>
+    Public Sub AClickGivesTheTextTheKeyboardAfterAMessageBox()
+        Start()
+        frm.TB.Text = Lao
+        frm.TB.Modified = True
+        Answer(Sub() frm.NewM.PerformClick(), "Cancel")
+        Dim mouseUp = GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        mouseUp.Invoke(frm.TB, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Assert.True(frm.TB.Focused)
+    End Sub
+
+    <Fact>
+    Public Sub TimeDateAppendsTheTimeToTheText()
+        Start()
+        frm.TB.Text = Lao
+        frm.TB.Select(0, 0)
+        frm.TDM.PerformClick()
+        Assert.StartsWith(Lao, frm.TB.Text)
+        Assert.InRange(Date.Parse(frm.TB.Text.Substring(Lao.Length)), Now.AddMinutes(-1), Now)
+        Assert.True(frm.TB.Modified)
+    End Sub
+
+    <Fact>
+    Public Sub WordWrapTogglesAndTheNextStartAppliesIt()
+        Start()
+        frm.WrdWM.PerformClick()
+        Assert.False(frm.TB.WordWrap)
+        Assert.Equal("&Word Wrap (Off)", frm.WrdWM.Text)
+        Assert.Equal({"Off", "Ascending", "English"}, File.ReadAllLines(SettingsFile))
+        Start(File.ReadAllLines(SettingsFile))
+        Assert.False(frm.TB.WordWrap)
+        Assert.Equal("&Word Wrap (Off)", frm.WrdWM.Text)
+        frm.WrdWM.PerformClick()
+        Assert.True(frm.TB.WordWrap)
+        Assert.Equal("On", File.ReadLines(SettingsFile).First())
+    End Sub
+
+    <Fact>
+    Public Sub WordWrapInLaoTogglesTheLaoCaptionAndClearsModified()
+        Start("Lao")
+        frm.TB.Text = Lao
+        frm.TB.Modified = True
+        frm.WrdWM.PerformClick()
+        Assert.Equal("ເ&ລິ້ມຄຳຢູ່ແຖວໃໝ່ (ປິດ)", frm.WrdWM.Text)
+        Assert.False(frm.TB.Modified)
+        frm.WrdWM.PerformClick()
+        Assert.Equal("ເ&ລິ້ມຄຳຢູ່ແຖວໃໝ່ (ເປິດ)", frm.WrdWM.Text)
+        Assert.Equal({"On", "Ascending", "Lao"}, File.ReadAllLines(SettingsFile))
+    End Sub
+End Class

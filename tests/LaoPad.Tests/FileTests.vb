@@ -1,0 +1,94 @@
+''' <summary>
+''' J2 File: New, Open, Save, Save As.
+''' </summary>
+Public Class FileTests
+    ''' <summary>
+    ''' Lao and English, with "é4" and "ດ" (U+0E94), both of which Mono's RTF writer puts as \'E94.
+    ''' </summary>
+    Const Lao As String = "ສະບາຍດີ ພີມລາວ Lao é4ດ"
+
+    Private Function Temp(ByVal name As String) As String
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "LaoPadFileTests")).FullName
+        File.Delete(Path.Combine(folder, name))
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>
+    ''' Answers a file dialog as Editor.Answer does (a path, or "Cancel"), once the dialog has listed
+    ''' its folder: Mono's listing thread throws, and ends the test run, when the dialog is gone first.
+    ''' </summary>
+    Private Function Listed(ByVal reply As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim until = Now.AddSeconds(0.5)
+                   Do While Now < until
+                       Application.DoEvents()
+                   Loop
+                   Dim controls = All(f)
+                   If reply <> "Cancel" Then controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = reply
+                   controls.OfType(Of Button).First(Function(b) b.Text = reply OrElse (reply <> "Cancel" AndAlso (b.Text = "Open" OrElse b.Text = "Save"))).PerformClick()
+               End Sub
+    End Function
+
+    <Theory>
+    <InlineData("lao.txt")>
+    <InlineData("lao.rtf")>
+    Public Sub LaoTextSurvivesSaveAsAndOpen(ByVal name As String)
+        Dim saved = Temp(name)
+        Start()
+        frm.TB.Text = Lao
+        frm.TB.Modified = True
+        Answer(Sub() frm.SaveasM.PerformClick(), Listed(saved))
+        Assert.Equal("lao - Laopad", frm.Text)
+        Answer(Sub() frm.NewM.PerformClick())
+        Assert.Empty(Seen)
+        Assert.Equal("", frm.TB.Text)
+        Assert.Equal("Untitled - Laopad", frm.Text)
+        Answer(Sub() frm.OpenM.PerformClick(), Listed(saved))
+        Assert.Equal(Lao, frm.TB.Text)
+        Assert.Equal("lao - Laopad", frm.Text)
+    End Sub
+
+    <Fact>
+    Public Sub NewAsksToSaveAChangedTextAndCancelKeepsIt()
+        Start()
+        frm.TB.Text = Lao
+        frm.TB.Modified = True
+        Answer(Sub() frm.NewM.PerformClick(), "Cancel")
+        Assert.Equal("The text in the Untitled - Laopad file has changed." & vbCrLf & vbCrLf & "Do you want to save the changes?", Seen.Single())
+        Answer(Sub() frm.NewM.PerformClick(), "Yes", Listed("Cancel"))
+        Assert.Equal(2, Seen.Count)
+        Assert.Equal(Lao, frm.TB.Text)
+        Answer(Sub() frm.NewM.PerformClick(), "No")
+        Assert.Equal("", frm.TB.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OpenSavesAChangedTextFirstAndCancelInTheDialogKeepsIt()
+        Dim saved = Temp("first.txt"), other = Temp("other.txt")
+        File.WriteAllLines(other, {"ພີມລາວ", "two"})
+        Start()
+        frm.TB.Text = Lao
+        frm.TB.Modified = True
+        Answer(Sub() frm.OpenM.PerformClick(), "No", Listed("Cancel"))
+        Assert.Equal(Lao, frm.TB.Text)
+        Answer(Sub() frm.OpenM.PerformClick(), "Yes", Listed(saved), Listed(other))
+        Assert.Equal(3, Seen.Count)
+        Assert.Equal(Lao, File.ReadAllLines(saved).Single())
+        Assert.Equal("ພີມລາວ" & vbCrLf & "two", frm.TB.Text)
+        Assert.Equal("other - Laopad", frm.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsksForANameOnlyWhileUntitledAlsoInLao()
+        Dim saved = Temp("ລາວ.txt")
+        Start("Lao")
+        frm.TB.Text = "one"
+        Answer(Sub() frm.SaveM.PerformClick(), Listed(saved))
+        Assert.Equal("ບັນທຶກເປັນ", Seen.Single())
+        Assert.Equal("ລາວ - ພີມລາວ", frm.Text)
+        frm.TB.Text = Lao
+        Answer(Sub() frm.SaveM.PerformClick())
+        Assert.Empty(Seen)
+        Assert.Equal(Lao, File.ReadAllLines(saved).Single())
+    End Sub
+End Class
