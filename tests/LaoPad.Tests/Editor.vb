@@ -61,6 +61,14 @@ Module Editor
 
     Private Sub Reply(ByVal f As Form, ByVal reply As Object)
         Dim controls = All(f)
+        ' Mono's file dialog lists its folder on a thread of its own, which ends the test run when
+        ' the dialog is gone before it is done.
+        If controls.OfType(Of ComboBox).Any(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown) Then
+            Dim until = Now.AddSeconds(0.5)
+            Do While Now < until
+                Application.DoEvents()
+            Loop
+        End If
         If reply Is Nothing Then
             f.Close()
         ElseIf TypeOf reply Is Action(Of Form) Then

@@ -13,22 +13,6 @@ Public Class FileTests
         Return Path.Combine(folder, name)
     End Function
 
-    ''' <summary>
-    ''' Answers a file dialog as Editor.Answer does (a path, or "Cancel"), once the dialog has listed
-    ''' its folder: Mono's listing thread throws, and ends the test run, when the dialog is gone first.
-    ''' </summary>
-    Private Function Listed(ByVal reply As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim until = Now.AddSeconds(0.5)
-                   Do While Now < until
-                       Application.DoEvents()
-                   Loop
-                   Dim controls = All(f)
-                   If reply <> "Cancel" Then controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = reply
-                   controls.OfType(Of Button).First(Function(b) b.Text = reply OrElse (reply <> "Cancel" AndAlso (b.Text = "Open" OrElse b.Text = "Save"))).PerformClick()
-               End Sub
-    End Function
-
     <Theory>
     <InlineData("lao.txt")>
     <InlineData("lao.rtf")>
@@ -37,13 +21,13 @@ Public Class FileTests
         Start()
         frm.TB.Text = Lao
         frm.TB.Modified = True
-        Answer(Sub() frm.SaveasM.PerformClick(), Listed(saved))
+        Answer(Sub() frm.SaveasM.PerformClick(), saved)
         Assert.Equal("lao - Laopad", frm.Text)
         Answer(Sub() frm.NewM.PerformClick())
         Assert.Empty(Seen)
         Assert.Equal("", frm.TB.Text)
         Assert.Equal("Untitled - Laopad", frm.Text)
-        Answer(Sub() frm.OpenM.PerformClick(), Listed(saved))
+        Answer(Sub() frm.OpenM.PerformClick(), saved)
         Assert.Equal(Lao, frm.TB.Text)
         Assert.Equal("lao - Laopad", frm.Text)
     End Sub
@@ -55,7 +39,7 @@ Public Class FileTests
         frm.TB.Modified = True
         Answer(Sub() frm.NewM.PerformClick(), "Cancel")
         Assert.Equal("The text in the Untitled - Laopad file has changed." & vbCrLf & vbCrLf & "Do you want to save the changes?", Seen.Single())
-        Answer(Sub() frm.NewM.PerformClick(), "Yes", Listed("Cancel"))
+        Answer(Sub() frm.NewM.PerformClick(), "Yes", "Cancel")
         Assert.Equal(2, Seen.Count)
         Assert.Equal(Lao, frm.TB.Text)
         Answer(Sub() frm.NewM.PerformClick(), "No")
@@ -69,9 +53,9 @@ Public Class FileTests
         Start()
         frm.TB.Text = Lao
         frm.TB.Modified = True
-        Answer(Sub() frm.OpenM.PerformClick(), "No", Listed("Cancel"))
+        Answer(Sub() frm.OpenM.PerformClick(), "No", "Cancel")
         Assert.Equal(Lao, frm.TB.Text)
-        Answer(Sub() frm.OpenM.PerformClick(), "Yes", Listed(saved), Listed(other))
+        Answer(Sub() frm.OpenM.PerformClick(), "Yes", saved, other)
         Assert.Equal(3, Seen.Count)
         Assert.Equal(Lao, File.ReadAllLines(saved).Single())
         Assert.Equal("ພີມລາວ" & vbCrLf & "two", frm.TB.Text)
@@ -83,7 +67,7 @@ Public Class FileTests
         Dim saved = Temp("ລາວ.txt")
         Start("Lao")
         frm.TB.Text = "one"
-        Answer(Sub() frm.SaveM.PerformClick(), Listed(saved))
+        Answer(Sub() frm.SaveM.PerformClick(), saved)
         Assert.Equal("ບັນທຶກເປັນ", Seen.Single())
         Assert.Equal("ລາວ - ພີມລາວ", frm.Text)
         frm.TB.Text = Lao
