@@ -558,9 +558,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     Private Sub TB_MouseClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TB.MouseUp
         Dim p As Point
         If e.Button = MouseButtons.Right Then
-            p = Cursor.Position
-            p.X = p.X - 200
-            p.Y = p.Y - 200
+            p = TB.PointToClient(Cursor.Position)
 
             sug1.Visible = False
             sug2.Visible = False
