@@ -570,9 +570,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         ' Under Mono a click does not give a RichTextBox the keyboard back after a modal window.
         TB.Focus()
         If e.Button = MouseButtons.Right Then
-            p = Cursor.Position
-            p.X = p.X - 200
-            p.Y = p.Y - 200
+            p = TB.PointToClient(Cursor.Position)
 
             sug1.Visible = False
             sug2.Visible = False
