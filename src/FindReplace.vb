@@ -19,6 +19,7 @@ Public Class FindReplace
         frm.findRequired = FB.Text
         frm.saveCurr = current
         frm.Activate()
+        frm.TB.Focus()
     End Sub
 
     Private Sub RepB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RepB.Click
@@ -46,6 +47,7 @@ Public Class FindReplace
             frm.findRequired = FB.Text
             frm.saveCurr = current
             frm.Activate()
+            frm.TB.Focus()
         ElseIf e.KeyValue = 27 Then
             frm.findRequired = FB.Text
             frm.saveCurr = current
@@ -121,8 +123,9 @@ Public Class FindReplace
                     If RepB.Visible = True Then
                         frm.TB.SelectedText = Replace.Text
                         ' This re-bases current onto the end of the inserted text. Replacing "abc"
-                        ' at 10 with "xy" gives 13 - 3 + 2 = 12.
-                        current = current - FB.TextLength + Replace.TextLength
+                        ' at 10 with "xy" gives 10 + 2 = 12. It counts from pos, because setting
+                        ' SelectedText raises Form1's TB_TextChanged, which moves current to the caret.
+                        current = pos + Replace.TextLength
                     End If
                 End If
             Else
@@ -257,7 +260,7 @@ Public Class FindReplace
                             current = allP(i - 1)
                             frm.TB.Select(current, str.Length)
                             current = current + str.Length
-                            Exit Function
+                            Return current
                         End If
                     Next
                     If interfaceBit = 0 Then
@@ -298,7 +301,7 @@ Public Class FindReplace
                     frm.TB.SelectedText = Replace.Text
                     ' Searching resumes after the inserted text, so a replacement containing the
                     ' search text is not matched again.
-                    current = current - FB.TextLength + Replace.TextLength
+                    current = pos + Replace.TextLength
                 End If
             End While
 

@@ -526,8 +526,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             ReplaceM.Enabled = True
         End If
         If Not fndObj Is Nothing Then
-            fndObj.current = TB.SelectionStart
-            saveCurr = TB.SelectionStart
+            fndObj.current = TB.SelectionStart + TB.SelectionLength
+            saveCurr = TB.SelectionStart + TB.SelectionLength
         End If
         Call takhreebKar()
     End Sub

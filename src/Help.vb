@@ -20,6 +20,13 @@ Public Class Help
     ''' </summary>
     Dim arr() As TreeNode
     ''' <summary>
+    ''' The built-in topics break their lines with these. Mono's RichTextBox keeps a CRLF as two
+    ''' characters, while the Select offsets below count each break as one, so here both are a
+    ''' bare LF, which is one character there and on Windows.
+    ''' </summary>
+    Const vbCrLf As String = vbLf
+    Const vbNewLine As String = vbLf
+    ''' <summary>
     ''' Builds the topic tree once per form instance. Labels are chosen from interfaceBit as it
     ''' stands at load, so they do not follow a later change.
     ''' </summary>

@@ -240,11 +240,12 @@ Partial Class myFont
             fs = SB.SelectedIndex
         End If
         If CheckBox1.Checked = True Then
-            ' Adding works because each flag bit is added at most once.
-            fs = fs + FontStyle.Underline
+            ' CheckBox1 (ຂີດອອກ) is strikeout and CheckBox2 (ຂີດກ້ອງ) underline, as populateFields
+            ' reads them. Adding works because each flag bit is added at most once.
+            fs = fs + FontStyle.Strikeout
         End If
         If CheckBox2.Checked = True Then
-            fs = fs + FontStyle.Strikeout
+            fs = fs + FontStyle.Underline
         End If
         Try
             ' Empty or non-numeric size text throws here, and the selection then keeps its old
@@ -268,10 +269,10 @@ Partial Class myFont
             fs = SB.SelectedIndex
         End If
         If CheckBox1.Checked = True Then
-            fs = fs + FontStyle.Underline
+            fs = fs + FontStyle.Strikeout
         End If
         If CheckBox2.Checked = True Then
-            fs = fs + FontStyle.Strikeout
+            fs = fs + FontStyle.Underline
         End If
         Try
             SM.Select(5, 13)
