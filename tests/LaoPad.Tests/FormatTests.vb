@@ -76,6 +76,7 @@ Public Class FormatTests
 
         frm.interfaceM.PerformClick()
         Assert.Equal("&File &About Laopad &Lao", frm.FileM.Text & " " & frm.AboutM.Text & " " & frm.interfaceM.Text)
+        Assert.Equal("To &English", frm.LaoEngM.Text)
         Assert.Equal("Untitled - Laopad", frm.Text)
         Assert.Equal("English", File.ReadAllLines(SettingsFile)(2))
     End Sub
