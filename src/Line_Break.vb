@@ -1,7 +1,7 @@
 Module Line_Break
     Dim input() As LaoChar
     Dim list() As LaoChar
-    Dim Mapping(12)() As Integer
+    Friend Mapping(12)() As Integer
     Dim count As Double = 0
 
     ''' <summary>

@@ -74,8 +74,7 @@ Module Sorting
     Private Function key(ByVal item As String, ByVal type As Byte) As List(Of Integer)
         Dim cols(item.Length - 1) As collLaoChar
         Dim values As New List(Of Integer)
-        Dim alphabet As String = ""
-        Dim bytes() As Byte
+        Dim alphabet() As Integer = {}
         Dim swap As collLaoChar
         Dim k As Integer = 0
         Dim m As Integer = 0
@@ -88,12 +87,9 @@ Module Sorting
         Next
         If type = 0 Then
             If Line_Break.controller(cols) = 0 Then Return Nothing
-            ' Group 2 of the mapping file, line 3, holds the consonants in the order of the Lao
-            ' alphabet: 29 codes from byte 22 on, low byte first (see Line_Break.loadMapping).
-            bytes = System.IO.File.ReadAllBytes(Application.StartupPath & "\Sort-Break" & "\mapping.txt")
-            For k = 0 To 28
-                alphabet = alphabet & ChrW(bytes(22 + 2 * k) + bytes(23 + 2 * k) * 256)
-            Next
+            ' Group 2 of the mapping that Line_Break has just read, line 3 of the file, holds the
+            ' consonants in the order of the Lao alphabet.
+            alphabet = Line_Break.Mapping(2)
         End If
 
         For k = 0 To cols.Length - 1
@@ -112,10 +108,10 @@ Module Sorting
                 ' after ຈ, not after ວ as its code would put it; any other character counts by its
                 ' code. Times 32 leaves room for the 29 places between ກ and the next code.
                 For m = start To k
-                    If alphabet.IndexOf(ChrW(cols(m).u)) < 0 Then
+                    If Array.IndexOf(alphabet, cols(m).u) < 0 Then
                         values.Add(cols(m).u * 32)
                     Else
-                        values.Add(AscW("ກ"c) * 32 + alphabet.IndexOf(ChrW(cols(m).u)))
+                        values.Add(AscW("ກ"c) * 32 + Array.IndexOf(alphabet, cols(m).u))
                     End If
                 Next
                 values.Add(-1)
