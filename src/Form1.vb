@@ -278,6 +278,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     End Sub
 
     Private Sub WrdWM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WrdWM.Click
+        Dim modBit As Boolean = TB.Modified
         If interfaceBit = 0 Then
             If TB.WordWrap = True Then
                 TB.WordWrap = False
@@ -300,9 +301,9 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             End If
         End If
 
-        ' Toggling word wrap clears TB.Modified. After a toggle, New, Open and Exit do not prompt
-        ' until the text is edited again.
-        TB.Modified = False
+        ' Switching WordWrap can mark the text changed; the state from before the toggle is put back,
+        ' so New, Open and Exit still prompt for a changed text and only for one.
+        TB.Modified = modBit
         Call saveCurrentSettings()
     End Sub
 
@@ -477,7 +478,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         Dim aboutObj As New About
         aboutObj.Show()
         If interfaceBit = 1 Then
-            aboutObj.Text = "ກ່&ຽວກັບ ພີມລາວ"
+            aboutObj.Text = "ກ່ຽວກັບ ພີມລາວ"
         End If
     End Sub
 
@@ -544,8 +545,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
     Private Sub TDM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TDM.Click
         Dim time As Date = Now
-        ' Appends the time at the end of the text, not at the caret.
-        TB.Text += Convert.ToString(time)
+        ' Puts the time at the caret, in place of the selection; the rest keeps its formatting.
+        TB.SelectedText = Convert.ToString(time)
         TB.Modified = True
     End Sub
 

@@ -73,15 +73,23 @@ Public Class EditTests
         Assert.True(frm.TB.Focused)
     End Sub
 
+    ''' <summary>
+    ''' The time goes in at the caret; the rest of the text keeps its words and its size.
+    ''' </summary>
     <Fact>
-    Public Sub TimeDateAppendsTheTimeToTheText()
+    Public Sub TimeDateGoesInAtTheCaret()
         Start()
         frm.TB.Text = Lao
-        frm.TB.Select(0, 0)
+        frm.TB.SelectAll()
+        frm.TB.SelectionFont = New Font(frm.TB.Font.FontFamily, 14)
+        frm.TB.Select(8, 0)
         frm.TDM.PerformClick()
-        Assert.StartsWith(Lao, frm.TB.Text)
-        Assert.InRange(Date.Parse(frm.TB.Text.Substring(Lao.Length)), Now.AddMinutes(-1), Now)
+        Assert.StartsWith("ສະບາຍດີ ", frm.TB.Text)
+        Assert.EndsWith("ພີມລາວ", frm.TB.Text)
+        Assert.InRange(Date.Parse(frm.TB.Text.Substring(8, frm.TB.TextLength - Lao.Length)), Now.AddMinutes(-1), Now)
         Assert.True(frm.TB.Modified)
+        frm.TB.Select(frm.TB.TextLength - 6, 6)
+        Assert.Equal(14, frm.TB.SelectionFont.Size)
     End Sub
 
     <Fact>
@@ -99,16 +107,28 @@ Public Class EditTests
         Assert.Equal("On", File.ReadLines(SettingsFile).First())
     End Sub
 
+    ''' <summary>
+    ''' A toggle leaves the text changed or unchanged: Exit still asks to save a changed text, and
+    ''' ends at once for an unchanged one.
+    ''' </summary>
     <Fact>
-    Public Sub WordWrapInLaoTogglesTheLaoCaptionAndClearsModified()
-        Start("Lao")
-        frm.TB.Text = Lao
-        frm.TB.Modified = True
-        frm.WrdWM.PerformClick()
+    Public Sub WordWrapInLaoTogglesTheLaoCaptionAndKeepsTheSavePrompt()
+        Dim program = Run("Lao")
+        frm.Invoke(Sub()
+                       frm.TB.Text = Lao
+                       frm.TB.Modified = True
+                       frm.WrdWM.PerformClick()
+                       Answer(Sub() frm.ExitM.PerformClick(), "Cancel")
+                   End Sub)
         Assert.Equal("ເ&ລິ້ມຄຳຢູ່ແຖວໃໝ່ (ປິດ)", frm.WrdWM.Text)
-        Assert.False(frm.TB.Modified)
-        frm.WrdWM.PerformClick()
-        Assert.Equal("ເ&ລິ້ມຄຳຢູ່ແຖວໃໝ່ (ເປິດ)", frm.WrdWM.Text)
+        Assert.Single(Seen)
+        frm.Invoke(Sub()
+                       frm.TB.Modified = False
+                       frm.WrdWM.PerformClick()
+                       Answer(Sub() frm.ExitM.PerformClick())
+                   End Sub)
+        Assert.Empty(Seen)
+        Assert.True(program.Join(10000))
         Assert.Equal({"On", "Ascending", "Lao"}, File.ReadAllLines(SettingsFile))
     End Sub
 End Class

@@ -32,6 +32,27 @@ Module Editor
     End Function
 
     ''' <summary>
+    ''' Starts the program as Start does, but through Sub Main on a thread of its own, so that ending
+    ''' the program does not end the tests.
+    ''' </summary>
+    Public Function Run(ByVal ParamArray settings() As String) As Threading.Thread
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        File.Delete(SettingsFile)
+        If settings.Length > 0 Then File.WriteAllLines(SettingsFile, settings)
+        interfaceBit = 0
+        frm = Nothing
+        Dim program As New Threading.Thread(AddressOf Startup.Main)
+        program.SetApartmentState(Threading.ApartmentState.STA)
+        program.Start()
+        Do Until frm IsNot Nothing AndAlso frm.IsHandleCreated AndAlso frm.Visible
+            Threading.Thread.Sleep(50)
+        Loop
+        Return program
+    End Function
+
+    ''' <summary>
     ''' Runs action. Each modal window that it opens takes the next reply: a button's text, a path
     ''' for a file dialog (typed in and confirmed), or an Action(Of Form). A window with no reply
     ''' left is closed.

@@ -72,7 +72,7 @@ Public Class FormatTests
         frm.ReplaceM.PerformClick()
         Assert.Equal("ປ່ຽນແທນ", Application.OpenForms.OfType(Of FindReplace).Single().Text)
         frm.AboutM.PerformClick()
-        Assert.Equal("ກ່&ຽວກັບ ພີມລາວ", Application.OpenForms.OfType(Of About).Single().Text)
+        Assert.Equal("ກ່ຽວກັບ ພີມລາວ", Application.OpenForms.OfType(Of About).Single().Text)
 
         frm.interfaceM.PerformClick()
         Assert.Equal("&File &About Laopad &Lao", frm.FileM.Text & " " & frm.AboutM.Text & " " & frm.interfaceM.Text)

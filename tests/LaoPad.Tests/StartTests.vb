@@ -24,25 +24,6 @@ Public Class StartTests
         Assert.Equal("Untitled - Laopad", frm.Text)
     End Sub
 
-    ''' <summary>
-    ''' Sub Main runs on a thread of its own, so that ending the program does not end the tests.
-    ''' </summary>
-    Private Function Run() As Threading.Thread
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
-        Next
-        File.Delete(SettingsFile)
-        interfaceBit = 0
-        frm = Nothing
-        Dim program As New Threading.Thread(AddressOf Startup.Main)
-        program.SetApartmentState(Threading.ApartmentState.STA)
-        program.Start()
-        Do Until frm IsNot Nothing AndAlso frm.IsHandleCreated AndAlso frm.Visible
-            Threading.Thread.Sleep(50)
-        Loop
-        Return program
-    End Function
-
     <Fact>
     Public Sub ExitAsksToSaveAChangedTextAndThenEndsTheProgram()
         Dim program = Run()
