@@ -69,7 +69,11 @@ Public Class TranslateModule
         Else
             strSQL = "insert into EngLao (EngWord, LaoWord, WordType, Pronunciation) values (?, ?, ?, ?)"
         End If
-        dbObj.AllQuery(SB.Text, TransB.Text, TypeB.Text, PronB.Text)
+        If dbObj.AllQuery(SB.Text, TransB.Text, TypeB.Text, PronB.Text) AndAlso type = 2 Then
+            ' A stored Lao word is known to the spell checker from now on, as if loaded at the start.
+            ReDim Preserve spellCheck(spellCheck.Length)
+            spellCheck(spellCheck.Length - 1) = SB.Text
+        End If
     End Sub
 
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click

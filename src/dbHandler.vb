@@ -27,7 +27,7 @@ Public Class dbHandler
 
     ''' <summary>
     ''' Runs strSQL as a non-query and reports the result in a message box; only OleDbException is
-    ''' caught here. values fill strSQL's ? in order.
+    ''' caught here. values fill strSQL's ? in order. Returns True when the row was stored.
     ''' </summary>
     Public Function AllQuery(ByVal ParamArray values() As Object)
         Dim conn As New OleDb.OleDbConnection(con)
@@ -43,6 +43,7 @@ Public Class dbHandler
         Next
         Try
             MyCommand.ExecuteNonQuery()
+            AllQuery = True
             If (interfaceBit = 0) Then
                 MessageBox.Show("Word has been added to dictionary", "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else

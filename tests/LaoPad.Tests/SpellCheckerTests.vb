@@ -102,4 +102,53 @@ Public Class SpellCheckerTests
         Assert.Equal("ສະບາຍດີ ປະເທດ ກີນ", frm.TB.Text)
         Assert.Equal("Black", Look(8, 5))
     End Sub
+
+    ''' <summary>
+    ''' A word added from the right-click menu is known to the next check at once. Its row is
+    ''' deleted before and after.
+    ''' </summary>
+    <Fact>
+    Public Sub AWordAddedFromTheRightClickMenuIsNoLongerMarked()
+        Dim delete As Action = Sub()
+                                   strSQL = "delete from LaoEng where LaoWord = ?"
+                                   Answer(Sub() Call New dbHandler().AllQuery("ກັບ"), "OK")
+                               End Sub
+        delete()
+        Start()
+        frm.TB.Text = "ສະບາຍດີ ກັບ ປີ"
+        frm.SpChkM.PerformClick()
+        frm.TB.Select(8, 3)
+        RightClick()
+        frm.addDic.PerformClick()
+        Application.OpenForms.OfType(Of TranslateModule)().Single().TransB.Text = "with"
+        Answer(Sub() Application.OpenForms.OfType(Of TranslateModule)().Single().EditB.PerformClick(), "OK")
+        frm.SpChkM.PerformClick()
+        Assert.Equal("ປີ", Checker().WordB.Text)
+        Assert.Equal("Black", Look(8, 3))
+        delete()
+    End Sub
+
+    ''' <summary>
+    ''' After the checker has changed words, a second check marks what a check of the same text
+    ''' afresh marks.
+    ''' </summary>
+    <Fact>
+    Public Sub ASecondCheckAfterChangesMarksAsAFreshCheck()
+        Dim marks As Func(Of String()) = Function() errorDetection.errors.Select(Function(i) errorDetection.words(i).txt).ToArray()
+        Start()
+        frm.TB.Text = "ສະບາຍດີ ຫລາຍ ຂ້ອຍ ໝາ ຫລາຍ ໝາ ຂອບໃຈ ຫລາຍ ເສືອ ໝູ ເສືອ"
+        frm.SpChkM.PerformClick()
+        For Each button In {Checker().NextB, Checker().IgnoreA, Checker().ChangeB, Checker().NextB, Checker().ChangeAll, Checker().NextB}
+            button.PerformClick()
+        Next
+        Assert.Null(Checker())
+        Dim text = frm.TB.Text
+        frm.SpChkM.PerformClick()
+        Dim second = marks()
+        Start()
+        frm.TB.Text = text
+        frm.SpChkM.PerformClick()
+        Assert.Equal({"ຫລາຍ", "ໝາ", "ໝາ", "ຫລາຍ", "ໝູ"}, marks())
+        Assert.Equal(marks(), second)
+    End Sub
 End Class
