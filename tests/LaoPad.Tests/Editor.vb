@@ -15,16 +15,22 @@ Module Editor
     End Property
 
     ''' <summary>
-    ''' Closes every open window, writes the given lines as currSetting.txt (none: no file) and
-    ''' starts a new editor into frm.
+    ''' Closes every open window and writes the given lines as currSetting.txt (none: no file).
     ''' </summary>
-    Public Function Start(ByVal ParamArray settings() As String) As Form1
+    Private Sub Reset(ByVal settings() As String)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
         File.Delete(SettingsFile)
         If settings.Length > 0 Then File.WriteAllLines(SettingsFile, settings)
         interfaceBit = 0
+    End Sub
+
+    ''' <summary>
+    ''' Resets and starts a new editor into frm.
+    ''' </summary>
+    Public Function Start(ByVal ParamArray settings() As String) As Form1
+        Reset(settings)
         frm = New Form1
         frm.Show()
         Application.DoEvents()
@@ -32,21 +38,17 @@ Module Editor
     End Function
 
     ''' <summary>
-    ''' Starts the program as Start does, but through Sub Main on a thread of its own, so that ending
-    ''' the program does not end the tests.
+    ''' Resets and starts the program through Sub Main on a thread of its own, so that ending the
+    ''' program does not end the tests.
     ''' </summary>
     Public Function Run(ByVal ParamArray settings() As String) As Threading.Thread
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
-        Next
-        File.Delete(SettingsFile)
-        If settings.Length > 0 Then File.WriteAllLines(SettingsFile, settings)
-        interfaceBit = 0
+        Reset(settings)
         frm = Nothing
         Dim program As New Threading.Thread(AddressOf Startup.Main)
         program.SetApartmentState(Threading.ApartmentState.STA)
         program.Start()
-        Do Until frm IsNot Nothing AndAlso frm.IsHandleCreated AndAlso frm.Visible
+        ' Mono's form is visible while its Load runs; Shown is raised after Load.
+        Do Until frm IsNot Nothing AndAlso GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)
             Threading.Thread.Sleep(50)
         Loop
         Return program
