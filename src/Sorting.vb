@@ -80,6 +80,7 @@ Module Sorting
         Dim m As Integer = 0
         Dim l As Integer = 0
         Dim start As Integer = 0
+        Dim place As Integer = 0
 
         For k = 0 To cols.Length - 1
             cols(k) = New collLaoChar
@@ -108,10 +109,11 @@ Module Sorting
                 ' after ຈ, not after ວ as its code would put it; any other character counts by its
                 ' code. Times 32 leaves room for the 29 places between ກ and the next code.
                 For m = start To k
-                    If Array.IndexOf(alphabet, cols(m).u) < 0 Then
+                    place = Array.IndexOf(alphabet, cols(m).u)
+                    If place < 0 Then
                         values.Add(cols(m).u * 32)
                     Else
-                        values.Add(AscW("ກ"c) * 32 + Array.IndexOf(alphabet, cols(m).u))
+                        values.Add(AscW("ກ"c) * 32 + place)
                     End If
                 Next
                 values.Add(-1)
