@@ -44,7 +44,7 @@ Public Class Conversion
             output(i) = -1
         Next
         For i = 0 To txtArray.Length - 1
-            input(i) = Convert.ToInt16(txtArray(i))
+            input(i) = Convert.ToInt32(txtArray(i))
         Next i
     End Sub
 
@@ -70,7 +70,8 @@ Public Class Conversion
     Private Sub conversion()
         Dim s, i, index As Integer
 
-        ' An input code with no matching source row adds nothing to the output.
+        ' An input code with no matching source row, such as a line break, goes to the output
+        ' unchanged; the extra input slot at the end adds nothing.
         For i = 0 To input.Length - 1
             For s = 0 To source.Length - 1
                 Try
@@ -88,6 +89,10 @@ Public Class Conversion
                 Catch expt As Exception
                 End Try
             Next
+            If (s = source.Length And i < input.Length - 1) Then
+                output(index) = input(i)
+                index = index + 1
+            End If
         Next
     End Sub
 

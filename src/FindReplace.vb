@@ -22,8 +22,13 @@ Public Class FindReplace
         frm.TB.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Replaces the next match. A selection, such as the match that Find Next selected, is
+    ''' searched from its start, so that match is the one replaced.
+    ''' </summary>
     Private Sub RepB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RepB.Click
-        find()
+        If frm.TB.SelectionLength > 0 Then current = frm.TB.SelectionStart
+        find(True)
 
     End Sub
 
@@ -93,9 +98,10 @@ Public Class FindReplace
     End Sub
     ''' <summary>
     ''' current is the search start. After a match it points just past the match, so the next Find
-    ''' cannot hit the same text again.
+    ''' cannot hit the same text again. Only the Replace button passes replacing, so Find Next and
+    ''' Enter select the match in the Replace dialog too.
     ''' </summary>
-    Public Sub find()
+    Public Sub find(Optional ByVal replacing As Boolean = False)
         Dim pos As Integer
         Dim allP() As Integer
         Dim length As Integer
@@ -120,7 +126,7 @@ Public Class FindReplace
                     frm.TB.Select(current, FB.TextLength)
                     ' A match at 10 of a three-character string leaves current at 13.
                     current = current + FB.TextLength
-                    If RepB.Visible = True Then
+                    If replacing Then
                         frm.TB.SelectedText = Replace.Text
                         ' This re-bases current onto the end of the inserted text. Replacing "abc"
                         ' at 10 with "xy" gives 10 + 2 = 12. It counts from pos, because setting

@@ -77,7 +77,7 @@ Public Class Form1
                 If savedFile = "" Then
                     Exit Sub
                 Else
-                    saveFile(savedFile)
+                    If Not saveFile(savedFile) Then Exit Sub
                 End If
             ElseIf retDialog = DialogResult.No Then
                 GoTo never
@@ -114,7 +114,7 @@ never:  End If
                 If savedFile = "" Then
                     Exit Sub
                 End If
-                saveFile(savedFile)
+                If Not saveFile(savedFile) Then Exit Sub
             ElseIf retDialog = DialogResult.No Then
                 GoTo nosave
             Else
@@ -144,10 +144,10 @@ exitAction:
             If fileName = "" Then
                 Exit Sub
             End If
-            saveFile(fileName)
+            If Not saveFile(fileName) Then Exit Sub
 
         Else
-            saveFile(currentFile)
+            If Not saveFile(currentFile) Then Exit Sub
         End If
         TB.Modified = False
     End Sub
@@ -159,7 +159,7 @@ exitAction:
         If fileName = "" Then
             GoTo exitAction
         Else
-            saveFile(fileName)
+            If Not saveFile(fileName) Then Exit Sub
             TB.Modified = False
         End If
 exitAction:
@@ -181,7 +181,7 @@ exitAction:
                 If savedFile = "" Then
                     Exit Sub
                 Else
-                    saveFile(savedFile)
+                    If Not saveFile(savedFile) Then Exit Sub
                 End If
             ElseIf retDialog = DialogResult.No Then
                 GoTo exitApp
@@ -692,7 +692,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             ' so running a break again does not stack markers. The text is rebuilt one character
             ' at a time through TB.Text, which replaces the whole content and its formatting on
             ' each step.
-            If Convert.ToInt16(charArr(i)) <> 8203 Then
+            If Convert.ToInt32(charArr(i)) <> 8203 Then
                 TB.Text += charArr(i)
             End If
         Next
@@ -858,9 +858,9 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         Next
 
         For i = 0 To charArr.Length - 1
-            ' Each UTF-16 code unit goes through Convert.ToInt16, which throws OverflowException
-            ' for any code unit above 32767. Text passed here must stay below that.
-            cols(i).u = Convert.ToInt16(charArr(i))
+            ' Each UTF-16 code unit goes in as its value, 0 to 65535; an emoji gives its two
+            ' surrogate halves.
+            cols(i).u = Convert.ToInt32(charArr(i))
         Next
 
         ' A result of 0 leaves TB untouched and only shows the message. Any other value rebuilds
@@ -926,7 +926,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             CombM.Enabled = True
             AlphaM.Enabled = True
             ' SelectionFont is Nothing when the selection mixes fonts. Reading .Name then throws,
-            ' and the conversion item keeps its earlier state.
+            ' and the conversion item stays disabled, as it does for a font not listed here.
+            ConvM.Enabled = False
             Try
                 Dim name As String
                 name = TB.SelectionFont.Name
@@ -1017,6 +1018,15 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
                     End If
                     TB.Modified = False
                 Catch ex As System.Exception
+                    ' A file that cannot be read is shown as an error and leaves a new, untitled
+                    ' text, so that Save cannot overwrite the file with nothing.
+                    If interfaceBit = 0 Then
+                        MessageBox.Show(ex.Message, "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Else
+                        MessageBox.Show(ex.Message, "ພີມລາວ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
+                    Call NewM_Click(Nothing, Nothing)
+                    Exit Sub
                 End Try
             Else
                 objReader = System.IO.File.OpenText(fileName)
@@ -1040,7 +1050,11 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
     End Sub
 
-    Private Sub saveFile(ByVal fileName As String)
+    ''' <summary>
+    ''' Returns False when an .rtf file could not be written; the error is shown, and the caller
+    ''' keeps the text as not saved.
+    ''' </summary>
+    Private Function saveFile(ByVal fileName As String) As Boolean
         currentFile = fileName
         ' The old file is deleted before writing. Any failure in the write below leaves no file at
         ' this path, and currentFile already names it.
@@ -1072,6 +1086,12 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
                 System.IO.File.WriteAllText(fileName, rtf.Append(res, at, res.Length - at).ToString())
                 TB.Modified = False
             Catch ex As System.Exception
+                If interfaceBit = 0 Then
+                    MessageBox.Show(ex.Message, "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Else
+                    MessageBox.Show(ex.Message, "ພີມລາວ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
+                Return False
             End Try
         Else
             ' File.CreateText and File.OpenText both use UTF-8, which keeps Lao characters intact
@@ -1085,7 +1105,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         End If
 
         Call printName()
-    End Sub
+        Return True
+    End Function
 
     Private Sub clear()
         TB.Modified = False

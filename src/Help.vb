@@ -610,11 +610,12 @@ Public Class Help
                 ' ArgumentOutOfRangeException for a negative start. No handler wraps this, so
                 ' rewording the text so that "Edit" no longer follows the start offset ends the
                 ' handler with an exception. Starting at 20 skips the "Edit" inside the heading
-                ' "Editing" at offset 1.
+                ' "Editing" at offset 1; 380, 180 and 280 reach the menu name in the Delete, Copy
+                ' and Paste lines.
                 RTB.Select(RTB.Find("Edit", 20, RichTextBoxFinds.MatchCase), 5)
                 RTB.SelectionFont = New Font(RTB.Font.Name, 12, FontStyle.Bold)
                 RTB.SelectionColor = Color.Red
-                RTB.Select(RTB.Find("Edit", 30, RichTextBoxFinds.MatchCase), 5)
+                RTB.Select(RTB.Find("Edit", 380, RichTextBoxFinds.MatchCase), 5)
                 RTB.SelectionFont = New Font(RTB.Font.Name, 12, FontStyle.Bold)
                 RTB.SelectionColor = Color.Red
                 RTB.Select(RTB.Find("Edit", 180, RichTextBoxFinds.MatchCase), 5)

@@ -313,12 +313,12 @@ Module Line_Break
             Else
                 ' count <> 0 means an in-range entry has already been seen, which also keeps k - 1
                 ' from being -1. Breaks are set on both sides of a run: after its last entry, and
-                ' on an outside entry that comes right before a run.
+                ' on an outside entry that comes right before a run, the first run too.
                 If count <> 0 Then
                     If input(k - 1).u >= 3713 And input(k - 1).u <= 3805 Then input(k - 1).b = 1
-                    If k + 1 <= input.Length - 1 Then
-                        If input(k + 1).u >= 3713 And input(k + 1).u <= 3805 Then input(k).b = 1
-                    End If
+                End If
+                If k + 1 <= input.Length - 1 Then
+                    If input(k + 1).u >= 3713 And input(k + 1).u <= 3805 Then input(k).b = 1
                 End If
             End If
         Next
@@ -1239,6 +1239,7 @@ Module Line_Break
             strt = 0
             collBit = 0
             temp = p
+            oFlg = 0
             If conditionOne(p, oFlg, 0) = 1 Then
                 ' p now sits one past the last consumed entry, so p - 1 is where this match ends.
                 ' Because the test is >=, a later pattern that ends at the same place replaces an
@@ -1253,9 +1254,11 @@ Module Line_Break
                     collBit = 1
                 End If
             End If
-            ' The start is put back before each dry run, because the conditions move p through
-            ' their ByRef parameter even when they fail.
+            ' The start is put back and oFlg cleared before each dry run, because the conditions
+            ' move p through their ByRef parameter even when they fail, and never clear oFlg: a
+            ' pattern that does not win must not leave its 1 for the winner's stp1.
             p = temp
+            oFlg = 0
             If conditionTwo(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1265,6 +1268,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionThree(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1274,6 +1278,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionFour(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1283,6 +1288,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionFive(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1292,6 +1298,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionSix(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1301,6 +1308,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionSeven(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1310,6 +1318,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionEight(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1319,6 +1328,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionNine(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1328,6 +1338,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionTen(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1337,6 +1348,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionEleven(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1346,6 +1358,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionTwelve(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1355,6 +1368,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionThirteen(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1364,6 +1378,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionFourteen(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1373,6 +1388,7 @@ Module Line_Break
                 End If
             End If
             p = temp
+            oFlg = 0
             If conditionFifteen(p, oFlg, 0) = 1 Then
                 If p - 1 >= strt Then
                     strt = p - 1
@@ -1462,11 +1478,13 @@ Module Line_Break
     End Sub
     ''' <summary>
     ''' Writes the real list entries back over the input objects at their ps, leaving out the two
-    ''' extra entries. Whole objects are replaced, so these input slots end up with list's b and w.
+    ''' extra entries. Whole objects are replaced, so these input slots end up with list's b and w,
+    ''' and keep the break that filterInput set after a run.
     ''' </summary>
     Private Sub unFilterInput()
         Dim k As Integer = 0
         For k = 0 To list.Length - 3
+            If input(list(k).ps).b = 1 Then list(k).b = 1
             input(list(k).ps) = list(k)
         Next k
     End Sub

@@ -193,15 +193,23 @@ Module errorDetection
                 Next
                 '*****************************************************************************************************
                 If (spaceCount > 1) Then
-                    ' Backtracking clears the previous pass's longest mark l and looks up the l +
-                    ' 1 syllables ending at k. For example, with a previous word of 3..5 (num 5, l
-                    ' = 2) and k = 6, syllables 4..6 are tried. On a hit, the previous word gets
-                    ' num 3 and the new word ends at 6.
+                    ' Backtracking clears the previous pass's longest mark and cuts the previous
+                    ' word back to its next shorter match; l is the number of syllables that this
+                    ' gives back, and the l + 1 syllables ending at k are looked up. For example,
+                    ' with a previous word of 3..5 (num 5, marks 0 and 2, so l = 2) and k = 6,
+                    ' syllables 4..6 are tried. On a hit, the previous word gets num 3 and the new
+                    ' word ends at 6; with marks 1 and 2, l = 1, 5..6 are tried and num becomes 4.
                     accumulativeWord = ""
                     ReDim prev(5)
                     For l = 5 To 0 Step -1
                         If (flag(l) = 1) Then        ' next marked in the flag
                             flag(l) = 0
+                            Exit For
+                        End If
+                    Next
+                    For j = l - 1 To 0 Step -1
+                        If (flag(j) = 1) Then
+                            l = l - j
                             Exit For
                         End If
                     Next
@@ -280,7 +288,7 @@ Module errorDetection
             If (arr.Length <> 0) Then
                 If (arr(0) = " ") Then
                     spaces += 1
-                ElseIf (Convert.ToInt16(arr(0)) = 10 Or Convert.ToInt16(arr(0)) = 13) Then
+                ElseIf (Convert.ToInt32(arr(0)) = 10 Or Convert.ToInt32(arr(0)) = 13) Then
                     paragraph += 1
                 Else
                     words += 1
@@ -343,7 +351,7 @@ Module errorDetection
             If (words(i).typ = "i") Then
                 synArray = words(i).txt.ToCharArray
                 For j = 0 To synArray.Length - 1
-                    If ((Convert.ToInt16(synArray(j)) > 3584) And (Convert.ToInt16(synArray(j)) <= 3839)) Then
+                    If ((Convert.ToInt32(synArray(j)) > 3584) And (Convert.ToInt32(synArray(j)) <= 3839)) Then
                         flag = 1
                         Exit For
                     End If

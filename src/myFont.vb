@@ -216,7 +216,7 @@ Partial Class myFont
         Dim i As Integer
         Dim j As Integer
         For i = 0 To str.Length - 1
-            j = Convert.ToInt16(str(i))
+            j = Convert.ToInt32(str(i))
             ' 48-57 are ASCII '0'-'9' and 3792-3801 are the Lao digits U+0ED0-U+0ED9. Any other
             ' character clears the box, which raises this event again with empty text.
             If Not (j >= 48 And j <= 57 Or j >= 3792 And j <= 3801) Then
@@ -299,7 +299,9 @@ Partial Class myFont
             g.DrawRectangle(cl, 1, j, 25, 15)
             myBrush = New SolidBrush(arr(i))
             g.FillRectangle(myBrush, 1, j, 25, 15)
+            myBrush.Dispose()
             j = j + 22
         Next
+        cl.Dispose()
     End Sub
 End Class

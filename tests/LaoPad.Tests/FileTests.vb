@@ -75,4 +75,33 @@ Public Class FileTests
         Assert.Empty(Seen)
         Assert.Equal(Lao, File.ReadAllLines(saved).Single())
     End Sub
+
+    ''' <summary>
+    ''' An .rtf file that cannot be read ("\'zz" is no hex code) leaves an untitled text, which
+    ''' Save does not write over it. One that cannot be written (a folder now stands at its path)
+    ''' keeps the text as not saved.
+    ''' </summary>
+    <Fact>
+    Public Sub AnRtfFileThatCannotBeReadOrWrittenIsShownAndNotTakenAsSaved()
+        Dim broken = Temp("broken.rtf"), saved = Temp("saved.rtf")
+        File.WriteAllText(broken, "{\rtf1 \'zz ok}")
+        Start()
+        Answer(Sub() frm.OpenM.PerformClick(), broken, "OK")
+        Assert.Equal(2, Seen.Count)
+        Assert.Equal("Untitled - Laopad", frm.Text)
+        Answer(Sub() frm.SaveM.PerformClick())
+        Assert.Single(Seen)
+        Assert.Equal("{\rtf1 \'zz ok}", File.ReadAllText(broken))
+
+        frm.TB.Text = Lao
+        Answer(Sub() frm.SaveasM.PerformClick(), saved)
+        File.Delete(saved)
+        Directory.CreateDirectory(saved)
+        frm.TB.Text = "ok"
+        frm.TB.Modified = True
+        Answer(Sub() frm.SaveM.PerformClick(), "OK")
+        Directory.Delete(saved)
+        Assert.Single(Seen)
+        Assert.True(frm.TB.Modified)
+    End Sub
 End Class

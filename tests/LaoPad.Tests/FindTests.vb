@@ -71,5 +71,16 @@ Public Class FindTests
         Answer(Sub() fnd.repAll.PerformClick(), "OK")
         Assert.Equal("ok!ok! ok! ok!", frm.TB.Text)
         Assert.Equal("Cannot find ""ດີ""", Seen.Single())
+
+        ' Find Next and Enter only select the next match; Replace then replaces that one.
+        fnd = Dialog(frm.ReplaceM, "ດີ ດີ ດີ")
+        fnd.FB.Text = "ດີ"
+        fnd.Replace.Text = "ok!"
+        fnd.FNextB.PerformClick()
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fnd.FB, {New KeyEventArgs(Keys.Enter)})
+        Assert.Equal("ດີ ດີ ດີ", frm.TB.Text)
+        Assert.Equal("3 2", frm.TB.SelectionStart & " " & frm.TB.SelectionLength)
+        fnd.RepB.PerformClick()
+        Assert.Equal("ດີ ok! ດີ", frm.TB.Text)
     End Sub
 End Class

@@ -14,6 +14,10 @@ Public Class LineBreakTests
         Answer(Sub() frm.SyllableBreak.PerformClick())
         Assert.Empty(Seen)
         Assert.Equal("ສະ|ບາຍ|ດີ| |ຂອບ|ໃຈ| |ໂຮງ|ຮຽນ| |ປະ|ເທດ|ລາວ| |ເຂົ້າ|" & vbLf & "Hello |ສະ|ບາຍ|ດີ| world", Marked(frm.TB.Text))
+        ' ໃຈ takes no optional marks, whatever ຂອບ took before it: a stray sign after it leaves it whole.
+        frm.TB.Text = "ຂອບໃຈະ"
+        Answer(Sub() frm.SyllableBreak.PerformClick())
+        Assert.Equal("ຂອບ|ໃຈ|ະ|", Marked(frm.TB.Text))
     End Sub
 
     <Fact>
@@ -26,6 +30,11 @@ Public Class LineBreakTests
         frm.TB.Text = "ກາກາ world"
         Answer(Sub() frm.WrdBrk.PerformClick())
         Assert.Equal("ກາ|ກາ| world|", Marked(frm.TB.Text))
+        ' A word that the next syllable cannot follow gives back syllables to its next shorter match.
+        spellCheck = {"ກາກາ", "ກາກາກາ", "ກາໄປ"}
+        frm.TB.Text = "ກາກາກາໄປ"
+        Answer(Sub() frm.WrdBrk.PerformClick())
+        Assert.Equal("ກາກາ|ກາໄປ|", Marked(frm.TB.Text))
     End Sub
 
     ''' <summary>
@@ -40,6 +49,21 @@ Public Class LineBreakTests
         Answer(Sub() frm.WordM.PerformClick(), "OK")
         File.Delete(path)
         Assert.Equal("ຈຳນວນທັງໝົດຂອງຄຳສັບ   : ໘" & vbCrLf & "ຈຳນວນທັງໝົດຂອງບ່ອນວ່າງ : ໔" & vbCrLf & "ຈຳນວນທັງໝົດຂອງຍໍ້ໜ້າ    : ໒" & vbCrLf, Seen.Single())
+    End Sub
+
+    ''' <summary>
+    ''' Each code unit of an emoji, above 32767, goes through as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub TextWithAnEmojiIsBrokenCountedAndChecked()
+        Start()
+        frm.TB.Text = "😀 ສະບາຍດີ ປີ"
+        Answer(Sub() frm.SyllableBreak.PerformClick())
+        Assert.Equal("😀 |ສະ|ບາຍ|ດີ| |ປີ|", Marked(frm.TB.Text))
+        Answer(Sub() frm.WordM.PerformClick(), "OK")
+        Assert.StartsWith("Total number of words          : 3", Seen.Single())
+        frm.SpChkM.PerformClick()
+        Assert.Equal("ປີ", frm.TB.SelectedText)
     End Sub
 
     ''' <summary>
