@@ -218,7 +218,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         TB.Undo()
         ' Mono's Undo does not repaint what it takes away.
         TB.Invalidate()
-        takhreebKar()
+        updateSelectionItems()
     End Sub
 
     Private Sub PasteM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteM.Click
@@ -250,7 +250,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             UndoM.Enabled = True
             UndoM1.Enabled = True
         End If
-        Call takhreebKar()
+        Call updateSelectionItems()
     End Sub
 
     Private Sub DeleteM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteM.Click
@@ -269,12 +269,12 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             ' Mono's object put back whole gives Lao as "?": its Unicode text is put back.
             Clipboard.SetDataObject(iData.GetData(DataFormats.UnicodeText))
         End If
-        Call takhreebKar()
+        Call updateSelectionItems()
     End Sub
 
     Private Sub SelectM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectM.Click
         TB.SelectAll()
-        Call takhreebKar()
+        Call updateSelectionItems()
     End Sub
 
     Private Sub WrdWM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WrdWM.Click
@@ -320,7 +320,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             If fontDLG_ret = DialogResult.OK Then
                 TB.SelectionFont = fontDLG.Font
                 TB.SelectionColor = fontDLG.Color
-                Call takhreebKar()
+                Call updateSelectionItems()
             Else
                 Exit Sub
             End If
@@ -540,7 +540,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             fndObj.current = TB.SelectionStart + TB.SelectionLength
             saveCurr = TB.SelectionStart + TB.SelectionLength
         End If
-        Call takhreebKar()
+        Call updateSelectionItems()
     End Sub
 
     Private Sub TDM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TDM.Click
@@ -600,7 +600,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             fndObj.current = TB.SelectionStart
             saveCurr = TB.SelectionStart
         End If
-        Call takhreebKar()
+        Call updateSelectionItems()
     End Sub
 
     Private Sub spellingOptions()
@@ -754,8 +754,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             source = "Alice_4"
         End If
         convObj.control(source, dest, TB)
-        ' Conversion disables itself. takhreebKar enables it again only for a non-empty selection
-        ' in one of its listed fonts.
+        ' Conversion disables itself. updateSelectionItems enables it again only for a non-empty
+        ' selection in one of its listed fonts.
         ConvM.Enabled = False
         UndoM.Enabled = True
         UndoM1.Enabled = True
@@ -905,7 +905,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             End If
             charArr(charArr.Length - 1) = ""
             TB.SelectedText = charArr
-            Call takhreebKar()
+            Call updateSelectionItems()
             TB.Modified = True
             UndoM.Enabled = True
             UndoM1.Enabled = True
@@ -916,7 +916,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     ''' Enables or disables every selection-dependent item. Call it after anything that changes the
     ''' selection or its text.
     ''' </summary>
-    Public Sub takhreebKar()
+    Public Sub updateSelectionItems()
         If TB.SelectionLength <> 0 Then
             CutM.Enabled = True
             DeleteM.Enabled = True

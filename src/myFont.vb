@@ -256,7 +256,7 @@ Partial Class myFont
 
         End Try
         ' This runs whether or not the font was applied.
-        frm.takhreebKar()
+        frm.updateSelectionItems()
         Me.Close()
     End Sub
     Private Sub sampleChange()
