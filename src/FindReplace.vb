@@ -46,7 +46,7 @@ Public Class FindReplace
     ''' Runs on KeyUp. Enter searches only when there is text to find, and 27 is the Escape key
     ''' code.
     ''' </summary>
-    Private Sub FB_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FB.KeyUp
+    Private Sub FB_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FB.KeyUp
         If e.KeyValue = Keys.Enter And FB.Text <> "" Then
             find()
             frm.findRequired = FB.Text

@@ -528,7 +528,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     ''' Runs on KeyUp, so TB already holds the typed change. It keeps the Find Next start position
     ''' at the caret.
     ''' </summary>
-    Private Sub TB_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TB.KeyUp
+    Private Sub TB_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TB.KeyUp
         If TB.Modified = True Then
             UndoM.Enabled = True
             UndoM1.Enabled = True
@@ -566,7 +566,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         End If
     End Sub
 
-    Private Sub TB_MouseClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TB.MouseUp
+    Private Sub TB_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TB.MouseUp
         Dim p As Point
         ' Under Mono a click does not give a RichTextBox the keyboard back after a modal window.
         TB.Focus()
