@@ -43,8 +43,7 @@ Public Class FindReplace
     End Sub
 
     ''' <summary>
-    ''' Runs on KeyUp. Enter searches only when there is text to find, and 27 is the Escape key
-    ''' code.
+    ''' Runs on KeyUp. Enter searches only when there is text to find.
     ''' </summary>
     Private Sub FB_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FB.KeyUp
         If e.KeyValue = Keys.Enter And FB.Text <> "" Then
@@ -53,7 +52,7 @@ Public Class FindReplace
             frm.saveCurr = current
             frm.Activate()
             frm.TB.Focus()
-        ElseIf e.KeyValue = 27 Then
+        ElseIf e.KeyValue = Keys.Escape Then
             frm.findRequired = FB.Text
             frm.saveCurr = current
             Me.Close()
@@ -80,7 +79,7 @@ Public Class FindReplace
     ''' Types 0 and 1 hide the replace controls. Any other type grows the form into the Replace
     ''' layout and hides Direction, so replacing always runs forward.
     ''' </summary>
-    Public Sub decide(ByVal type As Byte, ByVal rtb As Form1)
+    Public Sub decide(ByVal type As Byte, ByVal frm As Form1)
         If type = 0 Or type = 1 Then
             Label2.Visible = False
             Replace.Visible = False
@@ -93,7 +92,7 @@ Public Class FindReplace
             Me.Text = "Replace"
             match.Location = New Point(match.Location.X, match.Location.Y + 20)
         End If
-        frm = rtb
+        Me.frm = frm
         current = frm.saveCurr
     End Sub
     ''' <summary>
@@ -165,7 +164,7 @@ Public Class FindReplace
                         End If
                     Loop Until pos = -1
                 End If
-                If allP Is Nothing = True Then
+                If allP Is Nothing Then
                     If interfaceBit = 0 Then
                         MessageBox.Show("Cannot find """ & FB.Text & """", "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
@@ -254,7 +253,7 @@ Public Class FindReplace
                         End If
                     Loop Until pos = -1
                 End If
-                If allP Is Nothing = True Then
+                If allP Is Nothing Then
                     If interfaceBit = 0 Then
                         MessageBox.Show("Cannot find """ & str & """", "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
