@@ -65,9 +65,9 @@ Public Class Form1
         Dim retDialog As DialogResult
         If TB.Text <> "" And TB.Modified = True Then
             If interfaceBit = 0 Then
-                retDialog = MessageBox.Show("The text in the " + currentFile + " file has changed." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Do you want to save the changes?", "Laopad", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                retDialog = MessageBox.Show("The text in the " + currentFile + " file has changed." + vbCrLf + vbCrLf + "Do you want to save the changes?", "Laopad", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             Else
-                retDialog = MessageBox.Show("ຂໍ້ຄວາມຢູ່ໃນ " + currentFile + " ແຟ້ມໄດ້ປ່ຽນແລ້ວ." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "ທ່ານຕ້ອງການບັນທຶກສີ່ງທີ່ປ່ຽນແປງບໍ່?", "ພີມລາວ", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                retDialog = MessageBox.Show("ຂໍ້ຄວາມຢູ່ໃນ " + currentFile + " ແຟ້ມໄດ້ປ່ຽນແລ້ວ." + vbCrLf + vbCrLf + "ທ່ານຕ້ອງການບັນທຶກສີ່ງທີ່ປ່ຽນແປງບໍ່?", "ພີມລາວ", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             End If
 
             If retDialog = DialogResult.Yes Then
@@ -80,14 +80,14 @@ Public Class Form1
                     If Not saveFile(savedFile) Then Exit Sub
                 End If
             ElseIf retDialog = DialogResult.No Then
-                GoTo never
+                GoTo nosave
             Else
                 Exit Sub
             End If
         Else
 ' The No answer jumps to this label. Every path that does not Exit Sub reaches clear, so an empty
 ' or unmodified document is cleared without a prompt.
-never:  End If
+nosave: End If
             Call clear()
             If interfaceBit = 0 Then
                 currentFile = "Untitled - Laopad"
@@ -104,9 +104,9 @@ never:  End If
         Dim fileName As String
         If TB.Text <> "" And TB.Modified = True Then
             If interfaceBit = 0 Then
-                retDialog = MessageBox.Show("The text in the " + currentFile + " file has changed." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Do you want to save the changes?", "LaoPad", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                retDialog = MessageBox.Show("The text in the " + currentFile + " file has changed." + vbCrLf + vbCrLf + "Do you want to save the changes?", "LaoPad", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             Else
-                retDialog = MessageBox.Show("ຂໍ້ຄວາມຢູ່ໃນ " + currentFile + " ແຟ້ມໄດ້ປ່ຽນແລ້ວ." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "ທ່ານຕ້ອງການບັນທຶກສີ່ງທີ່ປ່ຽນແປງບໍ່?", "ພີມລາວ", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                retDialog = MessageBox.Show("ຂໍ້ຄວາມຢູ່ໃນ " + currentFile + " ແຟ້ມໄດ້ປ່ຽນແລ້ວ." + vbCrLf + vbCrLf + "ທ່ານຕ້ອງການບັນທຶກສີ່ງທີ່ປ່ຽນແປງບໍ່?", "ພີມລາວ", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             End If
 
             If retDialog = DialogResult.Yes Then
@@ -171,9 +171,9 @@ exitAction:
         Dim retDialog As DialogResult
         If TB.Text <> "" And TB.Modified = True Then
             If interfaceBit = 0 Then
-                retDialog = MessageBox.Show("The text in the " + currentFile + " file has changed." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Do you want to save the changes?", "LaoPad", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                retDialog = MessageBox.Show("The text in the " + currentFile + " file has changed." + vbCrLf + vbCrLf + "Do you want to save the changes?", "LaoPad", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             Else
-                retDialog = MessageBox.Show("ຂໍ້ຄວາມຢູ່ໃນ " + currentFile + " ແຟ້ມໄດ້ປ່ຽນແລ້ວ." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "ທ່ານຕ້ອງການບັນທຶກສີ່ງທີ່ປ່ຽນແປງບໍ່?", "ພີມລາວ", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                retDialog = MessageBox.Show("ຂໍ້ຄວາມຢູ່ໃນ " + currentFile + " ແຟ້ມໄດ້ປ່ຽນແລ້ວ." + vbCrLf + vbCrLf + "ທ່ານຕ້ອງການບັນທຶກສີ່ງທີ່ປ່ຽນແປງບໍ່?", "ພີມລາວ", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             End If
 
             If retDialog = DialogResult.Yes Then
@@ -344,7 +344,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         ' The sort order lives only in this caption, in English or Lao. collation and
         ' saveCurrentSettings both read it back by exact text, mnemonic included.
         Dim text As String
-        text = OrderM.Text()
+        text = OrderM.Text
         If interfaceBit = 0 Then
             If String.Compare("A&scending", text) = 0 Then
                 OrderM.Text = "De&scending"
@@ -423,8 +423,6 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     End Sub
 
     Private Sub TopicM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TopicM.Click
-        Dim p As Point
-        Dim hSpll As Size
         ' Only one help window exists at a time. The main form is given a fixed size and position
         ' before it opens.
         If Not helpObj Is Nothing Then
@@ -432,12 +430,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         End If
 
         helpObj = New Help
-        hSpll.Height = 495
-        hSpll.Width = 524
-        Me.Size = hSpll
-        p.X = 3
-        p.Y = 121
-        Me.Location = p
+        Me.Size = New Size(524, 495)
+        Me.Location = New Point(3, 121)
 
 
         helpObj.Show()
@@ -445,8 +439,6 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     End Sub
 
     Private Sub SpChkM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpChkM.Click
-        Dim hSpll As Size
-        Dim p As Point
         If TB.Text <> "" Then
             Call errorDetect(2)
             ' Only one spell checker window exists at a time.
@@ -454,12 +446,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
                 spllObj.Close()
             End If
             spllObj = New SpellChecker
-            hSpll.Height = 495
-            hSpll.Width = 624
-            Me.Size = hSpll
-            p.X = 23
-            p.Y = 121
-            Me.Location = p
+            Me.Size = New Size(624, 495)
+            Me.Location = New Point(23, 121)
 
             If IO.File.Exists(Application.StartupPath & "\Change Font\toLao.exe") Then
                 Shell(Application.StartupPath & "\Change Font\toLao.exe", AppWinStyle.MinimizedFocus)
@@ -544,9 +532,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     End Sub
 
     Private Sub TDM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TDM.Click
-        Dim time As Date = Now
         ' Puts the time at the caret, in place of the selection; the rest keeps its formatting.
-        TB.SelectedText = Convert.ToString(time)
+        TB.SelectedText = Convert.ToString(Now)
         TB.Modified = True
     End Sub
 
@@ -608,7 +595,6 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         Dim errBit As Byte
         Dim err As Integer
         Dim misspelledWord As String
-        Dim temp As Object
         Dim st As Integer
         Dim ed As Integer
 
@@ -621,11 +607,10 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             ' before the word is read back or replaced. For example, st 10 with length 3 probes
             ' 10, 11 and 12.
             TB.Select(err, 1)
-            temp = TB.SelectionColor
             ' A character counts as misspelled only if its colour is HotPink. Choosing a
             ' suggestion resets the colour to black, so this colour marker is the only link
             ' between the checker and the context menu.
-            If temp.Equals(Color.HotPink) Then
+            If TB.SelectionColor.Equals(Color.HotPink) Then
                 errBit = 1
                 Exit For
             End If
@@ -765,8 +750,6 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
     ''' edits English-Lao.
     ''' </summary>
     Public Sub searchWord(ByVal type As Byte)
-        Dim p As Point
-        Dim hSpll As Size
         ' Only one dictionary window exists at a time. The old one is closed and its list and
         ' label cleared before a new one opens.
         If Not dict Is Nothing Then
@@ -776,12 +759,8 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
 
         End If
         dict = New TranslateModule
-        hSpll.Height = 495
-        hSpll.Width = 624
-        Me.Size = hSpll
-        p.X = 23
-        p.Y = 121
-        Me.Location = p
+        Me.Size = New Size(624, 495)
+        Me.Location = New Point(23, 121)
 
         dict.Show()
 
@@ -824,11 +803,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
             End If
             fndObj = New FindReplace
             fndObj.FB.Text = findRequired
-            If type = 0 Then
-                fndObj.decide(type, Me)
-            Else
-                fndObj.decide(type, Me)
-            End If
+            fndObj.decide(type, Me)
 
             If interfaceBit = 1 Then
                 Call laoInterface.findReplaceModule(fndObj)
@@ -1037,7 +1012,7 @@ exitApp: RemoveHandler MyBase.Closing, AddressOf Form1_Closing
                 Do Until res Is Nothing
                     res = objReader.ReadLine()
                     If Not res Is Nothing Then
-                        TB.Text += Chr(13) + Chr(10) + res
+                        TB.Text += vbCrLf + res
                     End If
                 Loop
                 objReader.Close()
