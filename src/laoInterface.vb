@@ -2,14 +2,13 @@ Option Strict Off
 Option Explicit On 
 Module laoInterface
 	''' <summary>
-	''' Type 1 runs changeEngMenus, which puts up the Lao captions. Any other value runs
-	''' changeLaoMenus, which puts up the English ones.
+	''' Type 1 puts up the Lao captions, and any other value the English ones.
 	''' </summary>
 	Public Sub changeInterface(ByVal obj As Form1, ByVal type As Byte)
 		If type = 1 Then
-			changeEngMenus(obj)
+			toLaoMenus(obj)
 		Else
-			changeLaoMenus(obj)
+			toEnglishMenus(obj)
 		End If
 	End Sub
 	
@@ -17,7 +16,7 @@ Module laoInterface
 	''' The &amp; in each caption marks the next character as the menu access key. Items ending in
 	''' M1 get the same caption as their M counterparts.
 	''' </summary>
-	Private Sub changeLaoMenus(ByVal obj As Form1)
+	Private Sub toEnglishMenus(ByVal obj As Form1)
 		'Changing Form1 menu
 		obj.FileM.Text = "&File"
 		obj.NewM.Text = "&New"
@@ -88,7 +87,7 @@ Module laoInterface
 		obj.AboutM.Text = "&About Laopad"
 	End Sub
 	
-	Private Sub changeEngMenus(ByVal obj As Form1)
+	Private Sub toLaoMenus(ByVal obj As Form1)
 		'Changing Form1 menu
 		obj.FileM.Text = "ແ&ຟ້ມ"
 		obj.NewM.Text = "&ສ້າງໃໝ່"
@@ -160,15 +159,13 @@ Module laoInterface
 	End Sub
 	
 	Public Sub translationModule(ByVal obj As TranslateModule, ByVal type As Byte)
-		' Bold Xor Bold is 1 Xor 1 = 0, which is FontStyle.Regular, so these labels and buttons
-		' are not bold.
-		obj.Label1.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Label2.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Label3.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Label4.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.GoB.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.EditB.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Cancel.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
+		obj.Label1.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.Label2.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.Label3.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.Label4.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.GoB.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.EditB.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.Cancel.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
 		
 		' Types 0 and 1 are the two translate directions and share the search label. Type 2 and
 		' any other value are the two dictionary-edit dialogs.
@@ -195,23 +192,21 @@ Module laoInterface
 	End Sub
 	
 	Public Sub findReplaceModule(ByVal obj As FindReplace)
-		obj.FNextB.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.RepB.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.cancel.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.repAll.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.cancel.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.match.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Direction.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.up.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Down.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Label1.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Label2.Font = New Font("Saysettha OT", 9, FontStyle.Bold Xor FontStyle.Bold)
+		obj.FNextB.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.RepB.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.cancel.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.repAll.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.match.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.Direction.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.up.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.Down.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.Label1.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
+		obj.Label2.Font = New Font("Saysettha OT", 9, FontStyle.Regular)
 		
 		obj.FNextB.Text = "ຊອກຫາຕໍ່ໄປ"
 		obj.RepB.Text = "ປ່ຽນແທນ"
 		obj.cancel.Text = "ຍົກເລີກ"
 		obj.repAll.Text = "ປ່ຽນແທນໝົດ"
-		obj.cancel.Text = "ຍົກເລີກ"
 		obj.match.Text = "ກໍລະນີກົງກັນ"
 		obj.Direction.Text = "ທິດທາງໃດ"
 		obj.up.Text = "ຂື້ນ"
@@ -232,13 +227,13 @@ Module laoInterface
 	''' There is no English branch here; the spell checker is always relabelled in Lao.
 	''' </summary>
 	Public Sub spellCheckModule(ByVal obj As SpellChecker)
-		obj.Label1.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.Label2.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.NextB.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.IgnoreA.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.ChangeB.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.ChangeAll.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
-		obj.AddDict.Font = New Font("Saysettha OT", 10, FontStyle.Bold Xor FontStyle.Bold)
+		obj.Label1.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.Label2.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.NextB.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.IgnoreA.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.ChangeB.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.ChangeAll.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
+		obj.AddDict.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
 		
 		obj.Label1.Text = "ຄຳທີ່ຜິດ"
 		obj.Label2.Text = "ຄຳສະເໜີ"
