@@ -100,25 +100,15 @@ Public Class Conversion
     '**************************************reading the encodings in the program
     '*******************************files*******************************************************
     Private Function loadSelectedEncodings(ByVal src As String, ByVal dest As String) As Byte
-        Dim mode As Byte
-
-        If (String.Compare(src, "Unicode") = 0) Then
-            mode = 1
-        End If
         src = "\Conversion\" + src + ".txt"
         src = Application.StartupPath + src
-        If (Me.readEncoding(src, 0, mode) = 0) Then
+        If (Me.readEncoding(src, 0) = 0) Then
             Return 0
         End If
 
-        ' Reset, since mode still holds the value chosen for the source file.
-        mode = 0
-        If (String.Compare(dest, "Unicode") = 0) Then
-            mode = 1
-        End If
         dest = "\Conversion\" + dest + ".txt"
         dest = Application.StartupPath + dest
-        If (Me.readEncoding(dest, 1, mode) = 0) Then
+        If (Me.readEncoding(dest, 1) = 0) Then
             Return 0
         End If
 
@@ -129,19 +119,15 @@ Public Class Conversion
     ''' Each row is four hex digits, optionally followed by "+" (byte 43) and four more, then a line
     ''' end. Returns 1 when the file was read and 0 when it is missing.
     ''' </summary>
-    Private Function readEncoding(ByVal str As String, ByVal flag As Byte, ByVal st As Byte) As Byte
+    Private Function readEncoding(ByVal str As String, ByVal flag As Byte) As Byte
         If (File.Exists(str) = True) Then
             Dim s As FileStream = New FileStream(str, FileMode.Open, FileAccess.Read)
             Dim character As Char
             Dim [sbyte] As Byte
-            Dim input, i, l As Integer
+            Dim digit, i, l As Integer
             Dim tempTable() As table
 
-            If (st = 1) Then
-                ReDim tempTable(195)
-            Else
-                ReDim tempTable(195)
-            End If
+            ReDim tempTable(195)
 
             For i = 0 To tempTable.Length - 1
                 tempTable(i) = New table
@@ -151,26 +137,26 @@ Public Class Conversion
                 For l = 3 To 0 Step -1
                     [sbyte] = s.ReadByte
                     character = Convert.ToChar([sbyte])
-                    input = Me.toIntegr(character)
+                    digit = Me.toIntegr(character)
                     ' toIntegr gives 0 for anything but a-f, so decimal digits fall back to byte
                     ' minus 48; "0" yields 0 either way.
-                    If (input = 0) Then
-                        input = [sbyte] - 48
+                    If (digit = 0) Then
+                        digit = [sbyte] - 48
                     End If
                     ' The four digits are weighted 4096, 256, 16 and 1; for example "0E81" gives
                     ' 14*256 + 8*16 + 1 = 3713.
-                    tempTable(i).array(0) += input * (16 ^ l)
+                    tempTable(i).array(0) += digit * (16 ^ l)
                 Next
                 [sbyte] = s.ReadByte
                 If ([sbyte] = 43) Then
                     For l = 3 To 0 Step -1
                         [sbyte] = s.ReadByte
                         character = Convert.ToChar([sbyte])
-                        input = Me.toIntegr(character)
-                        If (input = 0) Then
-                            input = [sbyte] - 48
+                        digit = Me.toIntegr(character)
+                        If (digit = 0) Then
+                            digit = [sbyte] - 48
                         End If
-                        tempTable(i).array(1) += input * (16 ^ l)
+                        tempTable(i).array(1) += digit * (16 ^ l)
                     Next
                     [sbyte] = s.ReadByte
                 End If
@@ -184,10 +170,8 @@ Public Class Conversion
             s.Close()
 
             If (flag = 0) Then
-                ReDim source(tempTable.Length - 1)
                 source = tempTable
             Else
-                ReDim destination(tempTable.Length - 1)
                 destination = tempTable
             End If
         Else
@@ -205,18 +189,18 @@ Public Class Conversion
     ''' <summary>
     ''' Returns 10 to 15 for a-f in either case and 0 for every other character.
     ''' </summary>
-    Private Function toIntegr(ByVal flag As Char) As Integer
-        If (flag = "a") Or (flag = "A") Then
+    Private Function toIntegr(ByVal character As Char) As Integer
+        If (character = "a") Or (character = "A") Then
             Return 10
-        ElseIf (flag = "b") Or (flag = "B") Then
+        ElseIf (character = "b") Or (character = "B") Then
             Return 11
-        ElseIf (flag = "c") Or (flag = "C") Then
+        ElseIf (character = "c") Or (character = "C") Then
             Return 12
-        ElseIf (flag = "d") Or (flag = "D") Then
+        ElseIf (character = "d") Or (character = "D") Then
             Return 13
-        ElseIf (flag = "e") Or (flag = "E") Then
+        ElseIf (character = "e") Or (character = "E") Then
             Return 14
-        ElseIf (flag = "f") Or (flag = "F") Then
+        ElseIf (character = "f") Or (character = "F") Then
             Return 15
         Else
             Return 0
