@@ -22,7 +22,7 @@ Module errorDetection
     '==============================================================================================================
     Public Sub correctionControl(ByRef correction() As String, ByVal err As String)
         '************* local variables *************************************
-        Dim i, k, diff, highest As Integer
+        Dim i, diff, lowest As Integer
         ' Keeps the six best suggestions; sortArray holds their scores and is kept sorted
         ' ascending together with correction.
         Dim sortArray(5) As Integer
@@ -34,13 +34,13 @@ Module errorDetection
             ' adjacent duplicates are dropped.
             If (String.Compare(spellCheck(i), spellCheck(i - 1)) <> 0) Then
                 diff = myCompare(err, spellCheck(i))
-                ' A candidate replaces slot 0, which holds the lowest kept score; highest tracks
-                ' that lowest score, and ties also replace it.
-                If (diff >= highest) Then
+                ' A candidate replaces slot 0, which holds the lowest kept score; lowest tracks
+                ' that score, and ties also replace it.
+                If (diff >= lowest) Then
                     sortArray(0) = diff
                     correction(0) = spellCheck(i)
                     Array.Sort(sortArray, correction)
-                    highest = sortArray(0)
+                    lowest = sortArray(0)
                 End If
             End If
         Next
@@ -273,25 +273,24 @@ Module errorDetection
         ' Rewrites the text with a zero-width space after each word and counts words by their
         ' first character. A space counts as a space, LF (10) or CR (13) as a paragraph, and
         ' anything else as a word.
-        Dim i, paragraph, spaces, words As Integer
+        Dim i, paragraph, spaces, wordCount As Integer
         Dim arr() As Char
 
         tb.Text = ""
         i = 0
-        ' The local words counter hides the module array, hence the qualified name. The loop stops
-        ' at the first word with empty text and never reads the last slot.
-        Do While (errorDetection.words(i).txt <> Nothing And i < errorDetection.words.Length - 1)
-            tb.Text += errorDetection.words(i).txt
+        ' The loop stops at the first word with empty text and never reads the last slot.
+        Do While (words(i).txt <> Nothing And i < words.Length - 1)
+            tb.Text += words(i).txt
             tb.Text += Convert.ToChar(8203)
 
-            arr = errorDetection.words(i).txt.ToCharArray
+            arr = words(i).txt.ToCharArray
             If (arr.Length <> 0) Then
                 If (arr(0) = " ") Then
                     spaces += 1
-                ElseIf (Convert.ToInt32(arr(0)) = 10 Or Convert.ToInt32(arr(0)) = 13) Then
+                ElseIf (arr(0) = vbLf Or arr(0) = vbCr) Then
                     paragraph += 1
                 Else
-                    words += 1
+                    wordCount += 1
                 End If
             End If
             i += 1
@@ -299,12 +298,12 @@ Module errorDetection
 
         If (type = 0) Then
             If (interfaceBit = 0) Then
-                MessageBox.Show("Total number of words          : " & words & vbCrLf & _
+                MessageBox.Show("Total number of words          : " & wordCount & vbCrLf & _
                                      "Total number of spaces         : " & spaces & vbCrLf & _
                                      "Total number of paragraphs  : " & paragraph & vbCrLf, _
                                      "Laopad", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                MessageBox.Show("ຈຳນວນທັງໝົດຂອງຄຳສັບ   : " & laoDigits(words) & vbCrLf & _
+                MessageBox.Show("ຈຳນວນທັງໝົດຂອງຄຳສັບ   : " & laoDigits(wordCount) & vbCrLf & _
                                      "ຈຳນວນທັງໝົດຂອງບ່ອນວ່າງ : " & laoDigits(spaces) & vbCrLf & _
                                      "ຈຳນວນທັງໝົດຂອງຍໍ້ໜ້າ    : " & laoDigits(paragraph) & vbCrLf, _
                                      "ພີມລາວ", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -341,24 +340,24 @@ Module errorDetection
     Private Sub markErrors(ByVal tb As RichTextBox)
         ' Unknown words with no character in 3585..3839 (U+0E01..U+0EFF) are reset to "v", so only
         ' words in Thai or Lao script are marked.
-        Dim i, syllCount, pos1, flag, count1, len, j As Integer
+        Dim i, errCount, pos1, flag, count1, j As Integer
         Dim lengths(), positions() As Integer
-        Dim synArray() As Char
+        Dim chars() As Char
 
         i = 0
         Do While (words(i).txt <> Nothing And i < words.Length - 1)
             flag = 0
             If (words(i).typ = "i") Then
-                synArray = words(i).txt.ToCharArray
-                For j = 0 To synArray.Length - 1
-                    If ((Convert.ToInt32(synArray(j)) > 3584) And (Convert.ToInt32(synArray(j)) <= 3839)) Then
+                chars = words(i).txt.ToCharArray
+                For j = 0 To chars.Length - 1
+                    If ((Convert.ToInt32(chars(j)) > 3584) And (Convert.ToInt32(chars(j)) <= 3839)) Then
                         flag = 1
                         Exit For
                     End If
                 Next
                 If (flag = 1) Then
                     '-----marking errors
-                    syllCount = syllCount + 1
+                    errCount = errCount + 1
                 Else
                     words(i).typ = "v"
                 End If
@@ -367,9 +366,9 @@ Module errorDetection
         Loop
 
         ' With no errors these become empty arrays, and nothing is marked.
-        ReDim errorDetection.errors(syllCount - 1)
-        ReDim lengths(syllCount - 1)
-        ReDim positions(syllCount - 1)
+        ReDim errorDetection.errors(errCount - 1)
+        ReDim lengths(errCount - 1)
+        ReDim positions(errCount - 1)
 
         pos1 = 0
         tb.Text = ""
