@@ -2,7 +2,7 @@ Module Line_Break
     Dim input() As LaoChar
     Dim list() As LaoChar
     Friend Mapping(12)() As Integer
-    Dim count As Double = 0
+    Dim count As Integer = 0
 
     ''' <summary>
     ''' Returns 1 after copying b and w back into array, and leaves array(k).u unchanged. Exit
@@ -10,7 +10,7 @@ Module Line_Break
     ''' untouched. The mapping file is read again on every call.
     ''' </summary>
     Public Function controller(ByVal array() As collLaoChar) As Byte
-        Dim K As Integer = 0
+        Dim k As Integer = 0
 
         If loadMapping() = 0 Then
             Exit Function
@@ -18,11 +18,11 @@ Module Line_Break
             count = array.Length
             ' ReDim input(count) makes count + 1 entries. The last one is created but gets no
             ' character.
-            ReDim input(Count)
+            ReDim input(count)
             For k = 0 To count
                 input(k) = New LaoChar
             Next
-            For k = 0 To Count - 1
+            For k = 0 To count - 1
                 input(k).u = array(k).u
             Next
 
@@ -361,10 +361,9 @@ Module Line_Break
         Dim m As Integer = 0
         Dim l As Integer = 0
         Dim position As Integer = 0
-        Dim swap As New LaoChar
+        Dim swap As LaoChar
 
-        If start = last Then
-        Else
+        If start <> last Then
             For m = start To last - 1
                 For l = start To last - 1
                     If list(l).w > list(l + 1).w Then
@@ -1215,207 +1214,206 @@ Module Line_Break
 
     ''' <summary>
     ''' Marks syllable ends in list (b = 1 means a break after that entry) and writes the final
-    ''' ordering weights. Each pass tries all fifteen patterns from the same start, and strt = 0
-    ''' doubles as "no match". Every pattern consumes at least two entries, so a real match never
+    ''' ordering weights. Each pass tries all fifteen patterns from the same start; winner is the
+    ''' number of the pattern that won, and matchEnd = 0 doubles as "no match". Every pattern consumes at least two entries, so a real match never
     ''' ends at index 0.
     ''' </summary>
     Private Sub testConditions()
         Dim p As Integer = 0
-        Dim strt As Integer = 0
-        Dim stp1 As Integer = 0
+        Dim matchEnd As Integer = 0
+        Dim winnerFlag As Integer = 0
         Dim oFlg As Integer = 0
         Dim bnd As Integer = 0
-        Dim rvsp As Integer = 0
-        Dim temp As Integer = 0
-        Dim collBit As Byte = 0
+        Dim passStart As Integer = 0
+        Dim winner As Byte = 0
 
         p = 0
-        collBit = 0
-        ' The test reads temp, which is the start of the pass just made or the stepped-back start.
-        ' It compares temp with list.Length - 2, the number of real entries. The two extra entries
-        ' at the end of list give the start + 1 lookahead something to read past the last real
-        ' entry.
-        Do While temp < list.Length - 2
-            strt = 0
-            collBit = 0
-            temp = p
+        winner = 0
+        ' The test reads passStart, which is the start of the pass just made or the stepped-back
+        ' start. It compares passStart with list.Length - 2, the number of real entries. The two
+        ' extra entries at the end of list give the start + 1 lookahead something to read past the
+        ' last real entry.
+        Do While passStart < list.Length - 2
+            matchEnd = 0
+            winner = 0
+            passStart = p
             oFlg = 0
             If conditionOne(p, oFlg, 0) = 1 Then
                 ' p now sits one past the last consumed entry, so p - 1 is where this match ends.
                 ' Because the test is >=, a later pattern that ends at the same place replaces an
                 ' earlier one.
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    ' stp1 keeps the winner's oFlag. A value of 1 means the winner consumed
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    ' winnerFlag keeps the winner's oFlag. A value of 1 means the winner consumed
                     ' optional trailing entries, and the no-match branch below may give the last
                     ' of those back.
-                    stp1 = oFlg
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 1
+                    winner = 1
                 End If
             End If
             ' The start is put back and oFlg cleared before each dry run, because the conditions
             ' move p through their ByRef parameter even when they fail, and never clear oFlg: a
-            ' pattern that does not win must not leave its 1 for the winner's stp1.
-            p = temp
+            ' pattern that does not win must not leave its 1 in winnerFlag.
+            p = passStart
             oFlg = 0
             If conditionTwo(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 2
+                    winner = 2
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionThree(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 3
+                    winner = 3
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionFour(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 4
+                    winner = 4
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionFive(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 5
+                    winner = 5
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionSix(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 6
+                    winner = 6
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionSeven(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 7
+                    winner = 7
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionEight(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 8
+                    winner = 8
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionNine(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 9
+                    winner = 9
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionTen(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 10
+                    winner = 10
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionEleven(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 11
+                    winner = 11
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionTwelve(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 12
+                    winner = 12
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionThirteen(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 13
+                    winner = 13
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionFourteen(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 14
+                    winner = 14
                 End If
             End If
-            p = temp
+            p = passStart
             oFlg = 0
             If conditionFifteen(p, oFlg, 0) = 1 Then
-                If p - 1 >= strt Then
-                    strt = p - 1
-                    stp1 = oFlg
+                If p - 1 >= matchEnd Then
+                    matchEnd = p - 1
+                    winnerFlag = oFlg
                     oFlg = 0
-                    collBit = 15
+                    winner = 15
                 End If
             End If
 
 
-            p = temp
+            p = passStart
             ' No pattern matched at p. bnd holds the state since the last match: 0 is the first
             ' failure after a match, 1 is a one-entry backtrack being tried, and 2 is plain
             ' scanning one entry at a time.
-            If strt = 0 Then
+            If matchEnd = 0 Then
                 If bnd = 0 Then
-                    ' The last match took optional trailing marks (stp1 = 1), so its break moves
-                    ' one entry earlier and the next pass starts from the entry given back. For
+                    ' The last match took optional trailing marks (winnerFlag = 1), so its break
+                    ' moves one entry earlier and the next pass starts from the entry given back. For
                     ' example, a match covers 4..7 and the pass at 8 fails: p becomes 7, list(7).b
-                    ' is cleared, list(6).b is set and temp becomes 7. p - 1 is never below 0
+                    ' is cleared, list(6).b is set and passStart becomes 7. p - 1 is never below 0
                     ' here, because the match that set bnd to 0 ended at index 1 or later.
-                    If stp1 = 1 Then
+                    If winnerFlag = 1 Then
                         bnd = 1
                         p = p - 1
                         list(p).b = 0
                         list(p - 1).b = 1
-                        temp = p
+                        passStart = p
                     Else
                         p = p + 1
                         bnd = 2
@@ -1431,45 +1429,45 @@ Module Line_Break
             Else
                 ' A break goes after the syllable's last entry and, unless the syllable starts the
                 ' list, after the entry just before it.
-                list(strt).b = 1
+                list(matchEnd).b = 1
                 If p <> 0 Then
                     list(p - 1).b = 1
                 End If
                 ' Only the winning pattern is run a second time, from the same start and with
                 ' collBit 1, and only this run writes weights.
-                If collBit = 1 Then
+                If winner = 1 Then
                     conditionOne(p, oFlg, 1)
-                ElseIf collBit = 2 Then
+                ElseIf winner = 2 Then
                     conditionTwo(p, oFlg, 1)
-                ElseIf collBit = 3 Then
+                ElseIf winner = 3 Then
                     conditionThree(p, oFlg, 1)
-                ElseIf collBit = 4 Then
+                ElseIf winner = 4 Then
                     conditionFour(p, oFlg, 1)
-                ElseIf collBit = 5 Then
+                ElseIf winner = 5 Then
                     conditionFive(p, oFlg, 1)
-                ElseIf collBit = 6 Then
+                ElseIf winner = 6 Then
                     conditionSix(p, oFlg, 1)
-                ElseIf collBit = 7 Then
+                ElseIf winner = 7 Then
                     conditionSeven(p, oFlg, 1)
-                ElseIf collBit = 8 Then
+                ElseIf winner = 8 Then
                     conditionEight(p, oFlg, 1)
-                ElseIf collBit = 9 Then
+                ElseIf winner = 9 Then
                     conditionNine(p, oFlg, 1)
-                ElseIf collBit = 10 Then
+                ElseIf winner = 10 Then
                     conditionTen(p, oFlg, 1)
-                ElseIf collBit = 11 Then
+                ElseIf winner = 11 Then
                     conditionEleven(p, oFlg, 1)
-                ElseIf collBit = 12 Then
+                ElseIf winner = 12 Then
                     conditionTwelve(p, oFlg, 1)
-                ElseIf collBit = 13 Then
+                ElseIf winner = 13 Then
                     conditionThirteen(p, oFlg, 1)
-                ElseIf collBit = 14 Then
+                ElseIf winner = 14 Then
                     conditionFourteen(p, oFlg, 1)
-                ElseIf collBit = 15 Then
+                ElseIf winner = 15 Then
                     conditionFifteen(p, oFlg, 1)
                 End If
                 ' Scanning resumes right after the syllable, with the backtrack state reset.
-                p = strt + 1
+                p = matchEnd + 1
                 bnd = 0
             End If
 
