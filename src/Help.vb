@@ -37,7 +37,7 @@ Public Class Help
         Dim i As Integer
         ' Every slot gets a node before any text is set, so each index used below refers to an
         ' existing node.
-        For i = 0 To arr.Length() - 1
+        For i = 0 To arr.Length - 1
 
             arr(i) = New TreeNode()
 
@@ -94,10 +94,10 @@ Public Class Help
             arr(21).Text = "ຊຸດຕົວພິມ"
             arr(22).Text = "ການກຳນົດໜ້າຕາເປັນພາສາລາວ"
             ' The English branch keeps the "Help" title and the tree font set in the designer.
-            Me.Text() = "ຊ່ວຍເຫຼືອ"
+            Me.Text = "ຊ່ວຍເຫຼືອ"
             ' If this font is not installed, System.Drawing substitutes a default font rather than
             ' raising, so the Lao labels may show in another face.
-            Me.TreeView1.Font() = New Font("Saysettha OT", 10, FontStyle.Regular)
+            Me.TreeView1.Font = New Font("Saysettha OT", 10, FontStyle.Regular)
 
 
         End If
@@ -139,7 +139,7 @@ Public Class Help
         Me.TreeView1.Nodes.Add(arr(0))
         ' Runs after the root is in TreeView1, so arr(1) already belongs to this tree when it
         ' becomes the selection. The AfterSelect handler then fills the pane with the overview.
-        Me.TreeView1.SelectedNode() = arr(1)
+        Me.TreeView1.SelectedNode = arr(1)
         ' Runs after every Add so every branch is open when the window first shows.
         Me.TreeView1.ExpandAll()
 

@@ -9,18 +9,18 @@ Public Class dbHandler
     ''' opens the closed connection itself and closes it again. values fill strSQL's ? in order.
     ''' </summary>
     Public Function selectQuery(ByVal table As String, ByVal ParamArray values() As Object) As DataSet
-        Dim DB As Object = New OleDbConnection(con)
-        Dim commands As New OleDbCommand(strSQL, DB)
+        Dim DB As New OleDbConnection(con)
+        Dim command As New OleDbCommand(strSQL, DB)
         Dim value As Object
 
         For Each value In values
-            commands.Parameters.AddWithValue("", value)
+            command.Parameters.AddWithValue("", value)
         Next
 
-        dataAdapter = New OleDbDataAdapter(commands)
+        dataAdapter = New OleDbDataAdapter(command)
         dataSet = New DataSet
         dataAdapter.Fill(dataSet, table)
-        DB.close()
+        DB.Close()
 
         Return dataSet
     End Function
