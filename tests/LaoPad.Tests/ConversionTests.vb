@@ -1,5 +1,5 @@
 ''' <summary>
-''' J11 To Unicode. The text is an RTF in a stand-in legacy font (stubs/fonts.conf), holding the
+''' To Unicode. The text is an RTF in a stand-in legacy font (stubs/fonts.conf), holding the
 ''' bytes of Lao words in that font's layout, and then " ok" in another font.
 ''' </summary>
 Public Class ConversionTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J12 Translate and J13 Dictionary Edit.
+''' Translate and Dictionary Edit.
 ''' </summary>
 Public Class DictionaryTests
     ''' <summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J4 Edit (the Edit menu and the right-click menu), J6 Time/Date and J16 Word Wrap.
+''' Edit (the Edit menu and the right-click menu), Time/Date and Word Wrap.
 ''' </summary>
 Public Class EditTests
     Const Lao As String = "ສະບາຍດີ ພີມລາວ"

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J2 File: New, Open, Save, Save As.
+''' File: New, Open, Save, Save As.
 ''' </summary>
 Public Class FileTests
     ''' <summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J5 Find, Find Next (F3), Replace and Replace All in the FindReplace dialog.
+''' Find, Find Next (F3), Replace and Replace All in the FindReplace dialog.
 ''' </summary>
 Public Class FindTests
     ''' <summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J17 Font and J18 Interface, from the Format menu.
+''' Font and Interface, from the Format menu.
 ''' </summary>
 Public Class FormatTests
     Implements IDisposable

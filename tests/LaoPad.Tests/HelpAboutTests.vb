@@ -1,5 +1,5 @@
 ''' <summary>
-''' J19 Help Topics (English interface) and J20 About.
+''' Help Topics (English interface) and About.
 ''' </summary>
 Public Class HelpAboutTests
     <Fact>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J19 Help Topics with the Lao interface: each topic loads its text from Help\*.rtf.
+''' Help Topics with the Lao interface: each topic loads its text from Help\*.rtf.
 ''' </summary>
 Public Class HelpLaoTests
     Private Function Leaves(ByVal nodes As TreeNodeCollection) As List(Of TreeNode)

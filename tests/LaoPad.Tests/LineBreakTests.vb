@@ -1,5 +1,5 @@
 ''' <summary>
-''' J8 Syllable Break, J9 Word Break and J10 Word Count, and the syllable patterns of Line_Break
+''' Syllable Break, Word Break and Word Count, and the syllable patterns of Line_Break
 ''' that rest on Sort-Break\mapping.txt. In the expected texts "|" stands for U+200B.
 ''' </summary>
 Public Class LineBreakTests

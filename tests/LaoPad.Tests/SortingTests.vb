@@ -1,5 +1,5 @@
 ''' <summary>
-''' J7 Sort Data: Sorting.controller through Utilities > Sort Data, on the selected list.
+''' Sort Data: Sorting.controller through Utilities > Sort Data, on the selected list.
 ''' </summary>
 Public Class SortingTests
     Private Shared Sub SortSelection(ByVal item As MenuItem, ByVal start As Integer, ByVal length As Integer)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J14 Spell Checker and J15 right-click spelling suggestions. ປີ and ກີນ are not in the dictionary;
+''' Spell Checker and right-click spelling suggestions. ປີ and ກີນ are not in the dictionary;
 ''' each is one word of its own.
 ''' </summary>
 Public Class SpellCheckerTests

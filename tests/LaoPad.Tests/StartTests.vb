@@ -1,5 +1,5 @@
 ''' <summary>
-''' J1 Start and J3 Exit.
+''' Start and Exit.
 ''' </summary>
 Public Class StartTests
     <Fact>
