@@ -388,7 +388,7 @@ Module Line_Break
     ''' 250, and 41–43 get 300.
     ''' </summary>
     Private Function conditionOne(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case1collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 1 Or list(start).pb(0) = 2 Or list(start).pb(0) = 3 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -410,7 +410,7 @@ Module Line_Break
                 start = start + 1
                 ' The match counts once the prefix and the base are consumed. Every test after
                 ' this is optional and sets oFlag.
-                case1collBit = 1
+                matched = 1
                 If list(start).pb(0) = 52 Or list(start).pb(1) = 52 Then
                     If collBit = 1 Then list(start).w = 2
                     start = start + 1
@@ -450,7 +450,7 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case1collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -459,7 +459,7 @@ Module Line_Break
     ''' taken.
     ''' </summary>
     Private Function conditionTwo(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case2collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 1 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -488,7 +488,7 @@ Module Line_Break
                     If list(start).pb(1) = 22 Then
                         If collBit = 1 Then list(start).w = 20 + list(start).pb(1)
                         start = start + 1
-                        case2collBit = 1
+                        matched = 1
                         If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                             If collBit = 1 Then list(start).w = 200
                             start = start + 1
@@ -508,7 +508,7 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case2collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -516,7 +516,7 @@ Module Line_Break
     ''' trailing entries are taken, and oFlag is left alone.
     ''' </summary>
     Private Function conditionThree(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case3collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 1 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -542,11 +542,11 @@ Module Line_Break
                 If list(start).pb(0) = 32 Then
                     If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                     start = start + 1
-                    case3collBit = 1
+                    matched = 1
                 End If
             End If
         End If
-        Return case3collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -554,7 +554,7 @@ Module Line_Break
     ''' 31 before any optional trailing entries.
     ''' </summary>
     Private Function conditionFour(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case4collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 1 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -583,7 +583,7 @@ Module Line_Break
                     If list(start).pb(0) = 31 Then
                         If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                         start = start + 1
-                        case4collBit = 1
+                        matched = 1
                         If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                             If collBit = 1 Then list(start).w = 200
                             start = start + 1
@@ -603,7 +603,7 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case4collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -611,7 +611,7 @@ Module Line_Break
     ''' in pb(1) to pb(3). Only the 56 + 43 pair and 41–43 count as optional after that.
     ''' </summary>
     Private Function conditionFive(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case5collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 1 Or list(start).pb(0) = 2 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -640,7 +640,7 @@ Module Line_Break
                     If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                         If collBit = 1 Then list(start).w = 200
                         start = start + 1
-                        case5collBit = 1
+                        matched = 1
                         If (list(start).pb(0) = 56 Or list(start).pb(1) = 56) And list(start + 1).pb(0) = 43 Then
                             If collBit = 1 Then list(start).w = 200
                             start = start + 1
@@ -655,7 +655,7 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case5collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -663,7 +663,7 @@ Module Line_Break
     ''' Nothing is taken after the 23.
     ''' </summary>
     Private Function conditionThirteen(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case13collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 1 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -692,12 +692,12 @@ Module Line_Break
                 End If
                 If list(start).pb(0) = 23 Then
                     If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
-                    case13collBit = 1
+                    matched = 1
                     start = start + 1
                 End If
             End If
         End If
-        Return case13collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -705,7 +705,7 @@ Module Line_Break
     ''' after it are consumed without setting oFlag, so no backtrack follows this pattern.
     ''' </summary>
     Private Function conditionFourteen(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case14collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 3 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -727,7 +727,7 @@ Module Line_Break
                 If list(start).pb(0) = 17 Then
                     If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                     start = start + 1
-                    case14collBit = 1
+                    matched = 1
                     If list(start).pb(0) = 54 Then
                         If collBit = 1 Then list(start).w = 250
                         start = start + 1
@@ -739,7 +739,7 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case14collBit
+        Return matched
     End Function
 
 
@@ -747,7 +747,7 @@ Module Line_Break
     ''' Requires a class 2 or 3 prefix, a base, an optional 52 and 54, and then a required 32.
     ''' </summary>
     Private Function conditionSix(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case6collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 2 Or list(start).pb(0) = 3 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -773,11 +773,11 @@ Module Line_Break
                 If list(start).pb(0) = 32 Then
                     If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                     start = start + 1
-                    case6collBit = 1
+                    matched = 1
                 End If
             End If
         End If
-        Return case6collBit
+        Return matched
     End Function
 
     ''' <summary>
@@ -785,7 +785,7 @@ Module Line_Break
     ''' base is optional.
     ''' </summary>
     Private Function conditionSeven(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case7collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 4 Or list(start).pb(0) = 5 Then
             If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
             start = start + 1
@@ -800,7 +800,7 @@ Module Line_Break
             If list(start).pb(0) Mod 10 = 0 Or list(start).pb(1) Mod 10 = 0 Then
                 If collBit = 1 Then list(start).w = 0
                 start = start + 1
-                case7collBit = 1
+                matched = 1
                 If list(start).pb(0) = 52 Or list(start).pb(1) = 52 Then
                     If collBit = 1 Then list(start).w = 2
                     start = start + 1
@@ -830,14 +830,14 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case7collBit
+        Return matched
     End Function
 
     ''' <summary>
     ''' Has no prefix. It takes an optional 51, a base, an optional 52, and then a required 53.
     ''' </summary>
     Private Function conditionEight(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case8collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 51 Then
             If list(start + 1).pb(0) = 30 Or list(start + 1).pb(0) = 70 Or list(start + 1).pb(0) = 120 Or _
                 list(start + 1).pb(0) = 190 Or list(start + 1).pb(0) = 210 Or list(start + 1).pb(0) = 220 Or _
@@ -857,7 +857,7 @@ Module Line_Break
                 ' The 53 weight is 53 - 27 = 26.
                 If collBit = 1 Then list(start).w = list(start).pb(0) - 27
                 start = start + 1
-                case8collBit = 1
+                matched = 1
                 If list(start).pb(0) = 54 Then
                     If collBit = 1 Then list(start).w = 250
                     start = start + 1
@@ -880,10 +880,10 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case8collBit
+        Return matched
     End Function
     Private Function conditionNine(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case9collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 51 Then
             If list(start + 1).pb(0) = 30 Or list(start + 1).pb(0) = 70 Or list(start + 1).pb(0) = 120 Or _
                 list(start + 1).pb(0) = 190 Or list(start + 1).pb(0) = 210 Or list(start + 1).pb(0) = 220 Or _
@@ -904,7 +904,7 @@ Module Line_Break
             If list(start).pb(0) >= 11 And list(start).pb(0) <= 15 Then
                 If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                 start = start + 1
-                case9collBit = 1
+                matched = 1
                 If list(start).pb(0) = 54 Then
                     If collBit = 1 Then list(start).w = 250
                     start = start + 1
@@ -933,11 +933,11 @@ Module Line_Break
             End If
         End If
 
-        Return case9collBit
+        Return matched
     End Function
     Private Function conditionTen(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case10collBit As Byte = 0
-        Dim testt As Byte = 0
+        Dim matched As Byte = 0
+        Dim after17 As Byte = 0
         If list(start).pb(0) = 51 Then
             If list(start + 1).pb(0) = 30 Or list(start + 1).pb(0) = 70 Or list(start + 1).pb(0) = 120 Or _
                 list(start + 1).pb(0) = 190 Or list(start + 1).pb(0) = 210 Or list(start + 1).pb(0) = 220 Or _
@@ -954,15 +954,15 @@ Module Line_Break
                 start = start + 1
             End If
             If list(start).pb(0) = 16 Or list(start).pb(0) = 17 Then
-                ' testt allows the 21 step only after a 17, never after a 16.
-                If list(start).pb(0) = 17 Then testt = 1
+                ' after17 allows the 21 step only after a 17, never after a 16.
+                If list(start).pb(0) = 17 Then after17 = 1
                 If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                 start = start + 1
                 If list(start).pb(0) = 54 Then
                     If collBit = 1 Then list(start).w = 250
                     start = start + 1
                 End If
-                If testt = 1 Then
+                If after17 = 1 Then
                     If list(start).pb(2) = 21 Then
                         If collBit = 1 Then list(start).w = 20 + list(start).pb(2)
                         start = start + 1
@@ -972,7 +972,7 @@ Module Line_Break
                 If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                     If collBit = 1 Then list(start).w = 200
                     start = start + 1
-                    case10collBit = 1
+                    matched = 1
                     If (list(start).pb(0) = 56 Or list(start).pb(1) = 56) And list(start + 1).pb(0) = 43 Then
                         If collBit = 1 Then list(start).w = 200
                         start = start + 1
@@ -986,14 +986,14 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case10collBit
+        Return matched
     End Function
     ''' <summary>
     ''' Requires a base, an optional 52 (weighted 0), a 16, an optional 54, a 21 in pb(2), and then
     ''' a required 32.
     ''' </summary>
     Private Function conditionFifteen(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case15collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 51 Then
             If list(start + 1).pb(0) = 30 Or list(start + 1).pb(0) = 70 Or list(start + 1).pb(0) = 120 Or _
                 list(start + 1).pb(0) = 190 Or list(start + 1).pb(0) = 210 Or list(start + 1).pb(0) = 220 Or _
@@ -1022,15 +1022,15 @@ Module Line_Break
                     If list(start).pb(0) = 32 Then
                         If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                         start = start + 1
-                        case15collBit = 1
+                        matched = 1
                     End If
                 End If
             End If
         End If
-        Return case15collBit
+        Return matched
     End Function
     Private Function conditionEleven(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case11collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 51 Then
             If list(start + 1).pb(0) = 30 Or list(start + 1).pb(0) = 70 Or list(start + 1).pb(0) = 120 Or _
                 list(start + 1).pb(0) = 190 Or list(start + 1).pb(0) = 210 Or list(start + 1).pb(0) = 220 Or _
@@ -1045,20 +1045,20 @@ Module Line_Break
             ' A 52 that also carries 21 in pb(2) is consumed as a 52 only when one of two things
             ' follows, optionally past a 54. The first is a 21 and then a 55; the second is a 23
             ' or a pb(1) of 22. Otherwise start stays on it, and the 21 test below takes it as a
-            ' 21. test3 is only a lookahead index.
+            ' 21. ahead is only a lookahead index.
             If list(start).pb(0) = 52 Or list(start).pb(1) = 52 Then
-                Dim test3 As Integer = start
-                If list(test3).pb(2) = 21 Then
-                    If list(test3 + 1).pb(0) = 54 Then
-                        test3 = test3 + 1
+                Dim ahead As Integer = start
+                If list(ahead).pb(2) = 21 Then
+                    If list(ahead + 1).pb(0) = 54 Then
+                        ahead = ahead + 1
                     End If
-                    If list(test3 + 1).pb(2) = 21 Then
-                        If list(test3 + 2).pb(1) = 55 Or list(test3 + 2).pb(2) = 55 Or list(test3 + 2).pb(3) = 55 Then
+                    If list(ahead + 1).pb(2) = 21 Then
+                        If list(ahead + 2).pb(1) = 55 Or list(ahead + 2).pb(2) = 55 Or list(ahead + 2).pb(3) = 55 Then
                             If collBit = 1 Then list(start).w = 2
                             start = start + 1
                         End If
                     Else
-                        If list(test3 + 1).pb(0) = 23 Or list(test3 + 1).pb(1) = 22 Then
+                        If list(ahead + 1).pb(0) = 23 Or list(ahead + 1).pb(1) = 22 Then
                             If collBit = 1 Then list(start).w = 2
                             start = start + 1
                         End If
@@ -1076,7 +1076,7 @@ Module Line_Break
             If list(start).pb(2) = 21 Then
                 If collBit = 1 Then list(start).w = 20 + list(start).pb(2)
                 start = start + 1
-                case11collBit = 1
+                matched = 1
                 If list(start).pb(0) = 31 Then
                     If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
                     start = start + 1
@@ -1087,12 +1087,12 @@ Module Line_Break
                     oFlag = 1
                 ElseIf list(start).pb(0) = 33 Then
                     If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
-                    case11collBit = 0
+                    matched = 0
                     oFlag = 0
                     If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                         If collBit = 1 Then list(start).w = 200
                         start = start + 1
-                        case11collBit = 1
+                        matched = 1
                     End If
                 End If
                 If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
@@ -1121,7 +1121,7 @@ Module Line_Break
                     End If
                 End If
                 start = start + 1
-                case11collBit = 1
+                matched = 1
                 If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                     If collBit = 1 Then list(start).w = 200
                     start = start + 1
@@ -1139,10 +1139,10 @@ Module Line_Break
                 End If
             End If
         End If
-        Return case11collBit
+        Return matched
     End Function
     Private Function conditionTwelve(ByRef start As Integer, ByRef oFlag As Integer, ByVal collBit As Byte) As Byte
-        Dim case12collBit As Byte = 0
+        Dim matched As Byte = 0
         If list(start).pb(0) = 51 Then
             If list(start + 1).pb(0) = 30 Or list(start + 1).pb(0) = 70 Or list(start + 1).pb(0) = 120 Or _
                 list(start + 1).pb(0) = 190 Or list(start + 1).pb(0) = 210 Or list(start + 1).pb(0) = 220 Or _
@@ -1178,13 +1178,13 @@ Module Line_Break
             End If
             If list(start).pb(0) = 32 Then
                 If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
-                case12collBit = 1
+                matched = 1
                 start = start + 1
                 ' A 32 ends the pattern at once. The return skips the 56 + 43 and 41–43 tests.
-                Return case12collBit
+                Return matched
             ElseIf list(start).pb(0) = 31 Then
                 If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
-                case12collBit = 1
+                matched = 1
                 start = start + 1
                 If list(start).pb(1) = 55 Or list(start).pb(2) = 55 Or list(start).pb(3) = 55 Then
                     If collBit = 1 Then list(start).w = 200
@@ -1193,7 +1193,7 @@ Module Line_Break
                 End If
             ElseIf list(start).pb(0) = 33 Then
                 If collBit = 1 Then list(start).w = 20 + list(start).pb(0)
-                case12collBit = 1
+                matched = 1
                 start = start + 1
             End If
 
@@ -1208,7 +1208,7 @@ Module Line_Break
                 oFlag = 1
             End If
         End If
-        Return case12collBit
+        Return matched
     End Function
 
 
